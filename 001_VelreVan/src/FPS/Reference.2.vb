@@ -1,0 +1,1408 @@
+Option Strict Off
+Option Explicit On
+
+Imports System
+Imports System.ComponentModel
+Imports System.Diagnostics
+Imports System.Web.Services
+Imports System.Web.Services.Protocols
+Imports System.Xml.Serialization
+
+Namespace FPS
+    
+    ''' <summary>
+    ''' Search submission reply. The namespace in XmlTypeAttribute must match the one the service
+    ''' writes. If it does not, XmlSerializer does not bind the elements and every property keeps
+    ''' its default value. Both SearchRCompletedEventArgs and SearchRTCompletedEventArgs return this
+    ''' type.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "2.0.50727.4260"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://calnenex.com/FPS/FPSService")>  _
+    Public Class SearchRet
+        
+        ''' <summary>
+        ''' A Boolean field starts as False, so a reply that lacks a Success element reads as a
+        ''' failure rather than throwing.
+        ''' </summary>
+        Private successField As Boolean
+        
+        Private errorStrField As String
+        
+        ''' <summary>
+        ''' Stays Nothing when the reply has no ReferenceId element, so check it before using it as
+        ''' a key.
+        ''' </summary>
+        Private referenceIdField As String
+        
+        ''' <summary>
+        ''' XmlSerializer matches public read/write properties to elements by name. Renaming one
+        ''' breaks that match without any error, and the value stays at its default.
+        ''' </summary>
+        Public Property Success() As Boolean
+            Get
+                Return Me.successField
+            End Get
+            Set
+                Me.successField = value
+            End Set
+        End Property
+        
+        Public Property ErrorStr() As String
+            Get
+                Return Me.errorStrField
+            End Get
+            Set
+                Me.errorStrField = value
+            End Set
+        End Property
+        
+        Public Property ReferenceId() As String
+            Get
+                Return Me.referenceIdField
+            End Get
+            Set
+                Me.referenceIdField = value
+            End Set
+        End Property
+    End Class
+    
+    ''' <summary>
+    ''' Logon reply. Warning is a flag separate from Success, and nothing here makes one imply the
+    ''' other, so callers test both and show WarningMsg when Warning is set.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "2.0.50727.4260"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://calnenex.com/FPS/FPSService")>  _
+    Public Class UserLogonRet
+        
+        Private successField As Boolean
+        
+        Private errorStrField As String
+        
+        ''' <summary>
+        ''' Defaults to False when the element is absent, so a missing element means no warning is
+        ''' shown.
+        ''' </summary>
+        Private warningField As Boolean
+        
+        Private warningMsgField As String
+        
+        Public Property Success() As Boolean
+            Get
+                Return Me.successField
+            End Get
+            Set
+                Me.successField = value
+            End Set
+        End Property
+        
+        Public Property ErrorStr() As String
+            Get
+                Return Me.errorStrField
+            End Get
+            Set
+                Me.errorStrField = value
+            End Set
+        End Property
+        
+        Public Property Warning() As Boolean
+            Get
+                Return Me.warningField
+            End Get
+            Set
+                Me.warningField = value
+            End Set
+        End Property
+        
+        Public Property WarningMsg() As String
+            Get
+                Return Me.warningMsgField
+            End Get
+            Set
+                Me.warningMsgField = value
+            End Set
+        End Property
+    End Class
+    
+    ''' <summary>
+    ''' Device registration reply. RegistrationPending is carried apart from Success, so a reply can
+    ''' report success while registration is still pending. Callers should read both flags.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "2.0.50727.4260"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://calnenex.com/FPS/FPSService")>  _
+    Public Class DeviceRegistrationRet
+        
+        Private successField As Boolean
+        
+        Private errorStrField As String
+        
+        ''' <summary>
+        ''' False when the element is absent, which reads the same as "not pending".
+        ''' </summary>
+        Private registrationPendingField As Boolean
+        
+        Public Property Success() As Boolean
+            Get
+                Return Me.successField
+            End Get
+            Set
+                Me.successField = value
+            End Set
+        End Property
+        
+        Public Property ErrorStr() As String
+            Get
+                Return Me.errorStrField
+            End Get
+            Set
+                Me.errorStrField = value
+            End Set
+        End Property
+        
+        Public Property RegistrationPending() As Boolean
+            Get
+                Return Me.registrationPendingField
+            End Get
+            Set
+                Me.registrationPendingField = value
+            End Set
+        End Property
+    End Class
+    
+    ''' <summary>
+    ''' The smallest reply shape, holding only Success and ErrorStr.
+    ''' DeviceRegistrationRCompletedEventArgs returns it.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "2.0.50727.4260"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://calnenex.com/FPS/FPSService")>  _
+    Public Class Ret
+        
+        Private successField As Boolean
+        
+        Private errorStrField As String
+        
+        Public Property Success() As Boolean
+            Get
+                Return Me.successField
+            End Get
+            Set
+                Me.successField = value
+            End Set
+        End Property
+        
+        Public Property ErrorStr() As String
+            Get
+                Return Me.errorStrField
+            End Get
+            Set
+                Me.errorStrField = value
+            End Set
+        End Property
+    End Class
+    
+    ''' <summary>
+    ''' Reply listing every search in the history, with one array per attribute. Each array is
+    ''' serialized on its own, and nothing in this class checks that the arrays have the same
+    ''' length. Bound any index loop by each array's own Length.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "2.0.50727.4260"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://calnenex.com/FPS/FPSService")>  _
+    Public Class SearchHistoryAllRet
+        
+        Private successField As Boolean
+        
+        Private errorStrField As String
+        
+        ''' <summary>
+        ''' XmlSerializer leaves an array property as Nothing when the reply has no matching
+        ''' element, so test for Nothing before reading Length.
+        ''' </summary>
+        Private referenceIdsField() As String
+        
+        ''' <summary>
+        ''' Sent as an element of its own. Nothing here keeps it equal to ReferenceIds.Length, so do
+        ''' not use it as an array bound without checking.
+        ''' </summary>
+        Private referenceIdsCountField As Integer
+        
+        ''' <summary>
+        ''' Read under the same Nothing and length rules as ReferenceIds.
+        ''' </summary>
+        Private searchPendingField() As Boolean
+        
+        Private numberOfHitsField() As Integer
+        
+        Private searchFailureField() As Boolean
+        
+        Private searchFailureMsgField() As String
+        
+        Private searchDTField() As String
+        
+        Public Property Success() As Boolean
+            Get
+                Return Me.successField
+            End Get
+            Set
+                Me.successField = value
+            End Set
+        End Property
+        
+        Public Property ErrorStr() As String
+            Get
+                Return Me.errorStrField
+            End Get
+            Set
+                Me.errorStrField = value
+            End Set
+        End Property
+        
+        Public Property ReferenceIds() As String()
+            Get
+                Return Me.referenceIdsField
+            End Get
+            Set
+                Me.referenceIdsField = value
+            End Set
+        End Property
+        
+        Public Property ReferenceIdsCount() As Integer
+            Get
+                Return Me.referenceIdsCountField
+            End Get
+            Set
+                Me.referenceIdsCountField = value
+            End Set
+        End Property
+        
+        Public Property SearchPending() As Boolean()
+            Get
+                Return Me.searchPendingField
+            End Get
+            Set
+                Me.searchPendingField = value
+            End Set
+        End Property
+        
+        Public Property NumberOfHits() As Integer()
+            Get
+                Return Me.numberOfHitsField
+            End Get
+            Set
+                Me.numberOfHitsField = value
+            End Set
+        End Property
+        
+        Public Property SearchFailure() As Boolean()
+            Get
+                Return Me.searchFailureField
+            End Get
+            Set
+                Me.searchFailureField = value
+            End Set
+        End Property
+        
+        Public Property SearchFailureMsg() As String()
+            Get
+                Return Me.searchFailureMsgField
+            End Get
+            Set
+                Me.searchFailureMsgField = value
+            End Set
+        End Property
+        
+        Public Property SearchDT() As String()
+            Get
+                Return Me.searchDTField
+            End Get
+            Set
+                Me.searchDTField = value
+            End Set
+        End Property
+    End Class
+    
+    ''' <summary>
+    ''' Shorter history reply that carries only the reference IDs and their count.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "2.0.50727.4260"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://calnenex.com/FPS/FPSService")>  _
+    Public Class SearchHistoryRet
+        
+        Private successField As Boolean
+        
+        Private errorStrField As String
+        
+        Private referenceIdsField() As String
+        
+        ''' <summary>
+        ''' Independent of ReferenceIds.Length, as in SearchHistoryAllRet.
+        ''' </summary>
+        Private referenceIdsCountField As Integer
+        
+        Public Property Success() As Boolean
+            Get
+                Return Me.successField
+            End Get
+            Set
+                Me.successField = value
+            End Set
+        End Property
+        
+        Public Property ErrorStr() As String
+            Get
+                Return Me.errorStrField
+            End Get
+            Set
+                Me.errorStrField = value
+            End Set
+        End Property
+        
+        Public Property ReferenceIds() As String()
+            Get
+                Return Me.referenceIdsField
+            End Get
+            Set
+                Me.referenceIdsField = value
+            End Set
+        End Property
+        
+        Public Property ReferenceIdsCount() As Integer
+            Get
+                Return Me.referenceIdsCountField
+            End Get
+            Set
+                Me.referenceIdsCountField = value
+            End Set
+        End Property
+    End Class
+    
+    ''' <summary>
+    ''' Variant of SearchResultReturnRet in which Image is a String instead of a Byte array.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "2.0.50727.4260"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://calnenex.com/FPS/FPSService")>  _
+    Public Class SearchResultReturnTRet
+        
+        Private successField As Boolean
+        
+        Private errorStrField As String
+        
+        ''' <summary>
+        ''' This property has no base64Binary DataType, so the serializer passes the element text
+        ''' through unchanged. Turning it into bytes is left to the caller.
+        ''' </summary>
+        Private imageField As String
+        
+        ''' <summary>
+        ''' DataPrompts and DataVals are separate arrays, and nothing here checks their lengths
+        ''' against each other or against NumDataItems.
+        ''' </summary>
+        Private dataPromptsField() As String
+        
+        Private dataValsField() As String
+        
+        ''' <summary>
+        ''' Sent as its own element. It is 0 when the element is absent, even if the arrays hold
+        ''' items.
+        ''' </summary>
+        Private numDataItemsField As Integer
+        
+        Public Property Success() As Boolean
+            Get
+                Return Me.successField
+            End Get
+            Set
+                Me.successField = value
+            End Set
+        End Property
+        
+        Public Property ErrorStr() As String
+            Get
+                Return Me.errorStrField
+            End Get
+            Set
+                Me.errorStrField = value
+            End Set
+        End Property
+        
+        Public Property Image() As String
+            Get
+                Return Me.imageField
+            End Get
+            Set
+                Me.imageField = value
+            End Set
+        End Property
+        
+        Public Property DataPrompts() As String()
+            Get
+                Return Me.dataPromptsField
+            End Get
+            Set
+                Me.dataPromptsField = value
+            End Set
+        End Property
+        
+        Public Property DataVals() As String()
+            Get
+                Return Me.dataValsField
+            End Get
+            Set
+                Me.dataValsField = value
+            End Set
+        End Property
+        
+        Public Property NumDataItems() As Integer
+            Get
+                Return Me.numDataItemsField
+            End Get
+            Set
+                Me.numDataItemsField = value
+            End Set
+        End Property
+    End Class
+    
+    ''' <summary>
+    ''' Result detail reply, with the image as decoded bytes plus prompt and value arrays.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "2.0.50727.4260"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://calnenex.com/FPS/FPSService")>  _
+    Public Class SearchResultReturnRet
+        
+        Private successField As Boolean
+        
+        Private errorStrField As String
+        
+        Private imageField As Byte()
+        
+        Private dataPromptsField() As String
+        
+        Private dataValsField() As String
+        
+        Private numDataItemsField As Integer
+        
+        Public Property Success() As Boolean
+            Get
+                Return Me.successField
+            End Get
+            Set
+                Me.successField = value
+            End Set
+        End Property
+        
+        Public Property ErrorStr() As String
+            Get
+                Return Me.errorStrField
+            End Get
+            Set
+                Me.errorStrField = value
+            End Set
+        End Property
+        
+        ''' <summary>
+        ''' With DataType base64Binary, XmlSerializer decodes the element text into bytes. Four
+        ''' characters carry three bytes, so a 1,200-byte image arrives as 1,600 characters. If you
+        ''' remove the attribute or change the property type, the element is no longer read as
+        ''' base64.
+        ''' </summary>
+        <System.Xml.Serialization.XmlElementAttribute(DataType:="base64Binary")>  _
+        Public Property Image() As Byte()
+            Get
+                Return Me.imageField
+            End Get
+            Set
+                ' The setter stores the caller's array reference as it is, so later changes to
+                ' that array show through this property.
+                Me.imageField = value
+            End Set
+        End Property
+        
+        ''' <summary>
+        ''' Same rules as SearchResultReturnTRet: no link between these arrays and NumDataItems is
+        ''' enforced here.
+        ''' </summary>
+        Public Property DataPrompts() As String()
+            Get
+                Return Me.dataPromptsField
+            End Get
+            Set
+                Me.dataPromptsField = value
+            End Set
+        End Property
+        
+        Public Property DataVals() As String()
+            Get
+                Return Me.dataValsField
+            End Get
+            Set
+                Me.dataValsField = value
+            End Set
+        End Property
+        
+        Public Property NumDataItems() As Integer
+            Get
+                Return Me.numDataItemsField
+            End Get
+            Set
+                Me.numDataItemsField = value
+            End Set
+        End Property
+    End Class
+    
+    ''' <summary>
+    ''' Status reply for a single search. Polling code reads SearchPending and NumberOfHits
+    ''' together.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "2.0.50727.4260"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://calnenex.com/FPS/FPSService")>  _
+    Public Class SearchResultsRet
+        
+        Private successField As Boolean
+        
+        Private errorStrField As String
+        
+        Private searchPendingField As Boolean
+        
+        ''' <summary>
+        ''' An Integer field starts at 0, so a reply without this element reads as zero hits.
+        ''' </summary>
+        Private numberOfHitsField As Integer
+        
+        Public Property Success() As Boolean
+            Get
+                Return Me.successField
+            End Get
+            Set
+                Me.successField = value
+            End Set
+        End Property
+        
+        Public Property ErrorStr() As String
+            Get
+                Return Me.errorStrField
+            End Get
+            Set
+                Me.errorStrField = value
+            End Set
+        End Property
+        
+        Public Property SearchPending() As Boolean
+            Get
+                Return Me.searchPendingField
+            End Get
+            Set
+                Me.searchPendingField = value
+            End Set
+        End Property
+        
+        Public Property NumberOfHits() As Integer
+            Get
+                Return Me.numberOfHitsField
+            End Get
+            Set
+                Me.numberOfHitsField = value
+            End Set
+        End Property
+    End Class
+    
+    ''' <summary>
+    ''' Completion data for the asynchronous two-finger slap search. Each property reads a fixed
+    ''' slot of results: 0 is ReferenceId, 1 is Success, 2 is ErrorStr. These indices must stay in
+    ''' step with the order in which the results array is filled, or values are read into the wrong
+    ''' property.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.4252"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class SearchTwoFingerSlapCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        ''' <summary>
+        ''' Holds the array reference passed to the constructor. Array assignment does not copy, so
+        ''' the caller's array and this one are the same object.
+        ''' </summary>
+        Private results() As Object
+        
+        ''' <summary>
+        ''' Friend, so only code in this assembly can create these arguments. The base constructor
+        ''' keeps exception, cancelled and userState for the Error, Cancelled and UserState
+        ''' properties, which can be read without throwing.
+        ''' </summary>
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+        
+        Public ReadOnly Property ReferenceId() As String
+            Get
+                ' Throws TargetInvocationException, with the call's exception as inner, when Error
+                ' is set, and InvalidOperationException when the call was cancelled. A handler
+                ' should test Error and Cancelled first, or be ready to catch here.
+                Me.RaiseExceptionIfNecessary
+                ' Casting Nothing to String gives Nothing. A slot that holds any type other than
+                ' String throws InvalidCastException.
+                Return CType(Me.results(0),String)
+            End Get
+        End Property
+        
+        Public ReadOnly Property Success() As Boolean
+            Get
+                Me.RaiseExceptionIfNecessary
+                ' Casting Nothing to Boolean gives False, so an empty slot reads as a failed call.
+                Return CType(Me.results(1),Boolean)
+            End Get
+        End Property
+        
+        Public ReadOnly Property ErrorStr() As String
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(2),String)
+            End Get
+        End Property
+    End Class
+    
+    ''' <summary>
+    ''' Completion data for the plain search, with the same three-slot layout as the two-finger slap
+    ''' search: 0 is ReferenceId, 1 is Success, 2 is ErrorStr.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.4252"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class SearchCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        Private results() As Object
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+        
+        Public ReadOnly Property ReferenceId() As String
+            Get
+                ' Any read goes through the error and cancellation check before a slot is touched.
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(0),String)
+            End Get
+        End Property
+        
+        Public ReadOnly Property Success() As Boolean
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(1),Boolean)
+            End Get
+        End Property
+        
+        Public ReadOnly Property ErrorStr() As String
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(2),String)
+            End Get
+        End Property
+    End Class
+    
+    ''' <summary>
+    ''' Completion data whose single slot 0 holds a whole SearchRet rather than separate values.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.4252"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class SearchRCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        Private results() As Object
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+        
+        Public ReadOnly Property Result() As SearchRet
+            Get
+                Me.RaiseExceptionIfNecessary
+                ' Casting Nothing to SearchRet gives Nothing, so check the result before reading
+                ' its properties. A slot of any other type throws InvalidCastException.
+                Return CType(Me.results(0),SearchRet)
+            End Get
+        End Property
+    End Class
+    
+    ''' <summary>
+    ''' Same single-slot layout as SearchRCompletedEventArgs, also returning SearchRet.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.4252"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class SearchRTCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        Private results() As Object
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+        
+        Public ReadOnly Property Result() As SearchRet
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(0),SearchRet)
+            End Get
+        End Property
+    End Class
+    
+    ''' <summary>
+    ''' Completion data for the WSQ search: 0 is ReferenceId, 1 is Success, 2 is ErrorStr.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.4252"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class SearchWSQCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        Private results() As Object
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+        
+        Public ReadOnly Property ReferenceId() As String
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(0),String)
+            End Get
+        End Property
+        
+        Public ReadOnly Property Success() As Boolean
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(1),Boolean)
+            End Get
+        End Property
+        
+        Public ReadOnly Property ErrorStr() As String
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(2),String)
+            End Get
+        End Property
+    End Class
+    
+    ''' <summary>
+    ''' Completion data for a search status poll: 0 is SearchPending, 1 is NumberOfHits, 2 is
+    ''' Success, 3 is ErrorStr. Here Success and ErrorStr come after the payload slots.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.4252"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class SearchResultsCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        Private results() As Object
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+        
+        Public ReadOnly Property SearchPending() As Boolean
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(0),Boolean)
+            End Get
+        End Property
+        
+        Public ReadOnly Property NumberOfHits() As Integer
+            Get
+                Me.RaiseExceptionIfNecessary
+                ' Casting Nothing to Integer gives 0, so an empty slot reads as no hits.
+                Return CType(Me.results(1),Integer)
+            End Get
+        End Property
+        
+        Public ReadOnly Property Success() As Boolean
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(2),Boolean)
+            End Get
+        End Property
+        
+        Public ReadOnly Property ErrorStr() As String
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(3),String)
+            End Get
+        End Property
+    End Class
+    
+    ''' <summary>
+    ''' Single-slot wrapper returning SearchResultsRet.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.4252"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class SearchResultsRCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        Private results() As Object
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+        
+        Public ReadOnly Property Result() As SearchResultsRet
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(0),SearchResultsRet)
+            End Get
+        End Property
+    End Class
+    
+    ''' <summary>
+    ''' Completion data for a result detail request, in six slots: 0 is Image, 1 is DataPrompts, 2
+    ''' is DataVals, 3 is NumDataItems, 4 is Success, 5 is ErrorStr.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.4252"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class SearchResultReturnCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        Private results() As Object
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+        
+        Public ReadOnly Property Image() As Byte()
+            Get
+                Me.RaiseExceptionIfNecessary
+                ' Casting Nothing to a Byte array gives Nothing, so check the image before
+                ' decoding it.
+                Return CType(Me.results(0),Byte())
+            End Get
+        End Property
+        
+        Public ReadOnly Property DataPrompts() As String()
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(1),String())
+            End Get
+        End Property
+        
+        Public ReadOnly Property DataVals() As String()
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(2),String())
+            End Get
+        End Property
+        
+        Public ReadOnly Property NumDataItems() As Integer
+            Get
+                Me.RaiseExceptionIfNecessary
+                ' Gives 0 when the slot is empty, even if DataPrompts or DataVals hold items.
+                Return CType(Me.results(3),Integer)
+            End Get
+        End Property
+        
+        Public ReadOnly Property Success() As Boolean
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(4),Boolean)
+            End Get
+        End Property
+        
+        Public ReadOnly Property ErrorStr() As String
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(5),String)
+            End Get
+        End Property
+    End Class
+    
+    ''' <summary>
+    ''' Single-slot wrapper returning SearchResultReturnRet, where Image is bytes.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.4252"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class SearchResultReturnRCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        Private results() As Object
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+        
+        Public ReadOnly Property Result() As SearchResultReturnRet
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(0),SearchResultReturnRet)
+            End Get
+        End Property
+    End Class
+    
+    ''' <summary>
+    ''' Single-slot wrapper returning SearchResultReturnTRet, where Image is a String.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.4252"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class SearchResultReturnRTCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        Private results() As Object
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+        
+        Public ReadOnly Property Result() As SearchResultReturnTRet
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(0),SearchResultReturnTRet)
+            End Get
+        End Property
+    End Class
+    
+    ''' <summary>
+    ''' Completion data for a data-only result request, in five slots: 0 is DataPrompts, 1 is
+    ''' DataVals, 2 is NumDataItems, 3 is Success, 4 is ErrorStr. It carries no image slot, so every
+    ''' index sits one lower than in SearchResultReturnCompletedEventArgs.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.4252"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class SearchResultDataReturnCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        Private results() As Object
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+        
+        Public ReadOnly Property DataPrompts() As String()
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(0),String())
+            End Get
+        End Property
+        
+        Public ReadOnly Property DataVals() As String()
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(1),String())
+            End Get
+        End Property
+        
+        Public ReadOnly Property NumDataItems() As Integer
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(2),Integer)
+            End Get
+        End Property
+        
+        Public ReadOnly Property Success() As Boolean
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(3),Boolean)
+            End Get
+        End Property
+        
+        Public ReadOnly Property ErrorStr() As String
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(4),String)
+            End Get
+        End Property
+    End Class
+    
+    ''' <summary>
+    ''' Completion data for a thumbnail request: 0 is Image, 1 is Success, 2 is ErrorStr.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.4252"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class SearchResultThumbnailReturnCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        Private results() As Object
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+        
+        Public ReadOnly Property Image() As Byte()
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(0),Byte())
+            End Get
+        End Property
+        
+        Public ReadOnly Property Success() As Boolean
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(1),Boolean)
+            End Get
+        End Property
+        
+        Public ReadOnly Property ErrorStr() As String
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(2),String)
+            End Get
+        End Property
+    End Class
+    
+    ''' <summary>
+    ''' Completion data for a history request: 0 is ReferenceIds, 1 is ReferenceIdsCount, 2 is
+    ''' Success, 3 is ErrorStr.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.4252"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class SearchHistoryCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        Private results() As Object
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+        
+        Public ReadOnly Property ReferenceIds() As String()
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(0),String())
+            End Get
+        End Property
+        
+        Public ReadOnly Property ReferenceIdsCount() As Integer
+            Get
+                Me.RaiseExceptionIfNecessary
+                ' Gives 0 when the slot is empty. It is not derived from the ReferenceIds array.
+                Return CType(Me.results(1),Integer)
+            End Get
+        End Property
+        
+        Public ReadOnly Property Success() As Boolean
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(2),Boolean)
+            End Get
+        End Property
+        
+        Public ReadOnly Property ErrorStr() As String
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(3),String)
+            End Get
+        End Property
+    End Class
+    
+    ''' <summary>
+    ''' Single-slot wrapper returning SearchHistoryRet.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.4252"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class SearchHistoryRCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        Private results() As Object
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+        
+        Public ReadOnly Property Result() As SearchHistoryRet
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(0),SearchHistoryRet)
+            End Get
+        End Property
+    End Class
+    
+    ''' <summary>
+    ''' Completion data for the full history request, in nine slots: 0 is ReferenceIds, 1 is
+    ''' ReferenceIdsCount, 2 is SearchPending, 3 is NumberOfHits, 4 is SearchFailure, 5 is
+    ''' SearchFailureMsg, 6 is SearchDT, 7 is Success, 8 is ErrorStr. Adding or reordering a slot
+    ''' shifts every index after it.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.4252"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class SearchHistoryAllCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        Private results() As Object
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+        
+        Public ReadOnly Property ReferenceIds() As String()
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(0),String())
+            End Get
+        End Property
+        
+        Public ReadOnly Property ReferenceIdsCount() As Integer
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(1),Integer)
+            End Get
+        End Property
+        
+        Public ReadOnly Property SearchPending() As Boolean()
+            Get
+                Me.RaiseExceptionIfNecessary
+                ' Casting Nothing to a Boolean array gives Nothing rather than an empty array, so
+                ' test it before indexing.
+                Return CType(Me.results(2),Boolean())
+            End Get
+        End Property
+        
+        Public ReadOnly Property NumberOfHits() As Integer()
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(3),Integer())
+            End Get
+        End Property
+        
+        Public ReadOnly Property SearchFailure() As Boolean()
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(4),Boolean())
+            End Get
+        End Property
+        
+        Public ReadOnly Property SearchFailureMsg() As String()
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(5),String())
+            End Get
+        End Property
+        
+        Public ReadOnly Property SearchDT() As String()
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(6),String())
+            End Get
+        End Property
+        
+        Public ReadOnly Property Success() As Boolean
+            Get
+                Me.RaiseExceptionIfNecessary
+                ' Success sits at slot 7 here, after all seven payload slots.
+                Return CType(Me.results(7),Boolean)
+            End Get
+        End Property
+        
+        Public ReadOnly Property ErrorStr() As String
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(8),String)
+            End Get
+        End Property
+    End Class
+    
+    ''' <summary>
+    ''' Single-slot wrapper returning SearchHistoryAllRet.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.4252"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class SearchHistoryAllRCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        Private results() As Object
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+        
+        Public ReadOnly Property Result() As SearchHistoryAllRet
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(0),SearchHistoryAllRet)
+            End Get
+        End Property
+    End Class
+    
+    ''' <summary>
+    ''' Completion data for device registration in two slots: 0 is Success, 1 is ErrorStr. It
+    ''' carries no RegistrationPending value.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.4252"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class DeviceRegistrationCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        Private results() As Object
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+        
+        Public ReadOnly Property Success() As Boolean
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(0),Boolean)
+            End Get
+        End Property
+        
+        Public ReadOnly Property ErrorStr() As String
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(1),String)
+            End Get
+        End Property
+    End Class
+    
+    ''' <summary>
+    ''' Single-slot wrapper returning Ret, so RegistrationPending is not available through this type
+    ''' either.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.4252"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class DeviceRegistrationRCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        Private results() As Object
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+        
+        Public ReadOnly Property Result() As Ret
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(0),[Ret])
+            End Get
+        End Property
+    End Class
+    
+    ''' <summary>
+    ''' Completion data for a registration status check: 0 is RegistrationPending, 1 is Success, 2
+    ''' is ErrorStr.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.4252"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class DeviceRegistrationResultsExCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        Private results() As Object
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+        
+        Public ReadOnly Property RegistrationPending() As Boolean
+            Get
+                Me.RaiseExceptionIfNecessary
+                ' An empty slot gives False, which reads as "not pending".
+                Return CType(Me.results(0),Boolean)
+            End Get
+        End Property
+        
+        Public ReadOnly Property Success() As Boolean
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(1),Boolean)
+            End Get
+        End Property
+        
+        Public ReadOnly Property ErrorStr() As String
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(2),String)
+            End Get
+        End Property
+    End Class
+    
+    ''' <summary>
+    ''' Same three-slot layout as DeviceRegistrationResultsExCompletedEventArgs: 0 is
+    ''' RegistrationPending, 1 is Success, 2 is ErrorStr.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.4252"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class DeviceRegistrationResultsCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        Private results() As Object
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+        
+        Public ReadOnly Property RegistrationPending() As Boolean
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(0),Boolean)
+            End Get
+        End Property
+        
+        Public ReadOnly Property Success() As Boolean
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(1),Boolean)
+            End Get
+        End Property
+        
+        Public ReadOnly Property ErrorStr() As String
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(2),String)
+            End Get
+        End Property
+    End Class
+    
+End Namespace
