@@ -517,7 +517,7 @@ HandleError:
                                                        aPrints(6), _
                                                        aPrints(7), _
                                                        aPrints(8), _
-                                                       aPrints(10), _
+                                                       aPrints(9), _
                                                        MUGBlueCheck.clsMUGBlueCheck.BCImageType.ImageType_Bitmap)
 
         If lRC <> 0 Then
@@ -902,6 +902,115 @@ ErrorHandler:
         Call ServerDisconnected()
         Return RETURN_ERROR
 
+    End Function
+
+    Private Sub frmVelreVan_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+        m_ScreenLog.PostMessageToForm(Me.Text, Me.lblStatus)
+    End Sub
+
+    ''' <summary>
+    ''' Reads the local ini (m_CfgLocalFile) in the working folder and, when it names one, the
+    ''' server's config (m_CfgServerFile), fetched through the file service into m_CfgLocalSrvFile;
+    ''' every setting after "Server Config File" is then read from the server's config. A missing
+    ''' port is looked for in the Toshiba registry key, then in the list of Bluetooth ports. Returns
+    ''' 0, or 1 with m_LastError set.
+    ''' </summary>
+    Private Function Init() As Integer
+        Dim oCFG As CFG.clsCFG
+        Dim iRC As Integer
+        Dim sVal As String
+        Const RETURN_ERROR As Integer = 1
+
+        On Error GoTo ErrorHandler
+
+        If Not m_Path.EndsWith("\") Then m_Path = m_Path & "\"
+        oCFG = New CFG.clsCFG
+        oCFG.OpenCfgFile(m_Path & m_CfgLocalFile)
+
+        m_Port = Val(oCFG.GetVal("BC COMM Port"))
+        m_SerialNumber = oCFG.GetVal("Serial Number")
+        m_FIOURL = oCFG.GetVal("FIO URL")
+        m_CfgServerFile = oCFG.GetVal("Server Config File")
+        If m_CfgServerFile.Length > 0 Then
+            Dim oFIOC As FIOC.clsFIOC = New FIOC.clsFIOC
+            Dim aFD(0) As Byte
+            oFIOC.URL = m_FIOURL
+            iRC = oFIOC.ReadFile(m_CfgServerFile, aFD)
+            If iRC <> 0 Then
+                m_LastError = FIOCError(oFIOC.LastError)
+                Return RETURN_ERROR
+            End If
+            iRC = WriteFile(m_Path & m_CfgLocalSrvFile, aFD)
+            If iRC <> 0 Then Return RETURN_ERROR
+            oCFG.OpenCfgFile(m_Path & m_CfgLocalSrvFile)
+        End If
+
+        m_SubmitDir = oCFG.GetVal("Submit Directory")
+        m_FPSURL = oCFG.GetVal("FPS URL")
+        sVal = oCFG.GetVal("Fingers Allowed")
+        If sVal.Length > 0 Then m_FingersAllowed = sVal
+        sVal = oCFG.GetVal("Fingers Selected")
+        If sVal.Length > 0 Then m_FingersSelected = sVal
+        m_MissingAllowed = IsYes(oCFG.GetVal("Missing Allowed"), m_MissingAllowed)
+        m_IconNormal = oCFG.GetVal("Icon Normal")
+        m_IconWarn = oCFG.GetVal("Icon Warn")
+        m_StartMinimized = IsYes(oCFG.GetVal("Start Minimized"), m_StartMinimized)
+        m_ExitWhenShowing = IsYes(oCFG.GetVal("Exit When Showing"), m_ExitWhenShowing)
+        m_PromptForUserName = IsYes(oCFG.GetVal("Prompt For User Name"), m_PromptForUserName)
+        m_LogonTitle = oCFG.GetVal("Logon Title")
+        m_AppTitle = oCFG.GetVal("App Title")
+        If m_AppTitle.Length > 0 Then Me.Text = m_AppTitle
+        m_MaxBeeps = Val(oCFG.GetVal("Max Beeps"))
+        m_NotifyServerOnConnection = IsYes(oCFG.GetVal("Notify Server On Connection"), m_NotifyServerOnConnection)
+
+        If Not IO.Directory.Exists(m_Path & "queue") Then IO.Directory.CreateDirectory(m_Path & "queue")
+
+        If m_Port <= 0 Then
+            Dim sPort As String = ""
+            Dim sSerialNumber As String = ""
+            Dim bFound As Boolean = False
+
+            iRC = ReadToshibaRegistry(sPort, sSerialNumber, bFound)
+            If iRC <> 0 Then Return RETURN_ERROR
+            ' Only the first attempt reports a missing Bluetooth radio; the retries close quietly.
+            If Not bFound Then iRC = ReadListBlueChecks(sPort, sSerialNumber, bFound, m_InitFailureCount > 1)
+            If iRC <> 0 Then Return RETURN_ERROR
+            If Not bFound OrElse Not IsNumeric(sPort) Then
+                m_LastError = "The Blue Check port was not found. Set 'BC COMM Port' in " & m_CfgLocalFile & "."
+                Return RETURN_ERROR
+            End If
+
+            m_Port = CInt(sPort)
+            iRC = SavePort(m_Port)
+            If iRC <> 0 Then Return RETURN_ERROR
+            If sSerialNumber.Length > 0 Then
+                m_SerialNumber = sSerialNumber
+                iRC = SaveSerialNumber(m_SerialNumber)
+                If iRC <> 0 Then Return RETURN_ERROR
+            End If
+        End If
+
+        iRC = InitBlueCheck(m_Port)
+        If iRC <> 0 Then Return RETURN_ERROR
+
+        Me.BlueCheckPortToolStripMenuItem.Enabled = True
+        Me.BlueCheckSerialNumberToolStripMenuItem.Enabled = True
+        Me.FingersToolStripMenuItem.Enabled = True
+        Me.TestModeToolStripMenuItem.Enabled = True
+
+        Return 0
+        Exit Function
+ErrorHandler:
+        m_LastError = "Init failed. " & Err.Description
+        Return RETURN_ERROR
+
+    End Function
+    ''' <summary>
+    ''' Y, Yes, True or 1 in any case is True, any other value False; an empty value keeps Default.
+    ''' </summary>
+    Private Function IsYes(ByVal Value As String, ByVal [Default] As Boolean) As Boolean
+        If Value.Length <= 0 Then Return [Default]
+        Return InStr(",Y,YES,TRUE,1,", "," & UCase(Value) & ",") > 0
     End Function
 
     ''' <summary>
