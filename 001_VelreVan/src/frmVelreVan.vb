@@ -1285,15 +1285,15 @@ ErrorHandler:
             iIndexEnd = InStr(iIndexFound + sSearch.Length, sContent, ChrW(&H22), CompareMethod.Binary)
             If iIndexEnd > 0 Then
                 bFound = True
-                sNewContent = sNewContent & Mid(sContent, iIndex, iIndexFound + sSearch.Length - 1)
+                sNewContent = sNewContent & Mid(sContent, iIndex, iIndexFound + sSearch.Length - iIndex)
                 sNewContent = sNewContent & SerialNumber
-                sNewContent = sNewContent & Mid(sContent, iIndexEnd)
                 iIndex = iIndexEnd
                 iIndexFound = InStr(iIndex, sContent, sSearch, CompareMethod.Text)
             Else
                 iIndexFound = 0
             End If
         Loop
+        sNewContent = sNewContent & Mid(sContent, iIndex)
 
         If bFound = True Then
             Using oSW As New IO.StreamWriter(sFileName)

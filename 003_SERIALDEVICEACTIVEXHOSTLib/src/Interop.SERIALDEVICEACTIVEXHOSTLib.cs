@@ -189,6 +189,22 @@ namespace SERIALDEVICEACTIVEXHOSTLib
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(35)]
         void RequestSendTextAndJpg([System.Runtime.InteropServices.InAttribute()] ushort nInterval, [System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)] string szMsg, [System.Runtime.InteropServices.InAttribute()] ref byte ucJpgBuffer, uint nLength);
+
+        int ErrorCode { get; }
+
+        string BlueCheckVersion { get; }
+
+        string BlueCheckSerialNo { get; }
+
+        uint LED_COLOR_GREEN { get; }
+
+        uint LED_COLOR_RED { get; }
+
+        uint LED_COLOR_YELLOW { get; }
+
+        short IMAGE_TYPE_BMP { get; }
+
+        short IMAGE_TYPE_WSQ { get; }
     }
     
     /// <summary>
@@ -263,6 +279,32 @@ namespace SERIALDEVICEACTIVEXHOSTLib
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(35)]
         public virtual extern void RequestSendTextAndJpg([System.Runtime.InteropServices.InAttribute()] ushort nInterval, [System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)] string szMsg, [System.Runtime.InteropServices.InAttribute()] ref byte ucJpgBuffer, uint nLength);
+
+        public virtual extern int ErrorCode { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] get; }
+
+        public virtual extern string BlueCheckVersion { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] get; }
+
+        public virtual extern string BlueCheckSerialNo { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] get; }
+
+        public virtual extern uint LED_COLOR_GREEN { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] get; }
+
+        public virtual extern uint LED_COLOR_RED { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] get; }
+
+        public virtual extern uint LED_COLOR_YELLOW { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] get; }
+
+        public virtual extern short IMAGE_TYPE_BMP { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] get; }
+
+        public virtual extern short IMAGE_TYPE_WSQ { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] get; }
+
+        public virtual extern event _ISerialDeviceAxHostEvents_ConnectedEventHandler Connected;
+
+        public virtual extern event _ISerialDeviceAxHostEvents_DisconnectedEventHandler Disconnected;
+
+        public virtual extern event _ISerialDeviceAxHostEvents_CapturedImageEventHandler CapturedImage;
+
+        public virtual extern event _ISerialDeviceAxHostEvents_CanceledCaptureEventHandler CanceledCapture;
+
+        public virtual extern event _ISerialDeviceAxHostEvents_MarkedFingerMissingEventHandler MarkedFingerMissing;
     }
     
     /// <summary>
@@ -303,6 +345,38 @@ namespace SERIALDEVICEACTIVEXHOSTLib
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(5)]
         void MarkedFingerMissing(int nCapturedNum);
+    }
+    
+    /// <summary>
+    /// The coclass interface: New on it makes the CoClass named here. There is no COM on this
+    /// machine, so that is the stand-in for the scanner and its control (stubs/BlueCheck).
+    /// </summary>
+    [System.Runtime.InteropServices.ComImportAttribute()]
+    [System.Runtime.InteropServices.GuidAttribute("E399AE3D-828E-43DE-A597-399DFB42977D")]
+    [System.Runtime.InteropServices.CoClassAttribute(typeof(BlueCheckStandIn))]
+    public interface SerialDeviceAxHost : ISerialDeviceAxHost, _ISerialDeviceAxHostEvents_Event
+    {
+    }
+    
+    /// <summary>
+    /// The control's events as managed events. Subscribing goes through the event provider, which
+    /// advises a sink helper on the control's connection point.
+    /// </summary>
+    [System.Runtime.InteropServices.ComEventInterfaceAttribute(typeof(_ISerialDeviceAxHostEvents), typeof(_ISerialDeviceAxHostEvents_EventProvider))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(16)))]
+    [System.Runtime.InteropServices.ComVisibleAttribute(false)]
+    public interface _ISerialDeviceAxHostEvents_Event
+    {
+        
+        event _ISerialDeviceAxHostEvents_ConnectedEventHandler Connected;
+
+        event _ISerialDeviceAxHostEvents_DisconnectedEventHandler Disconnected;
+
+        event _ISerialDeviceAxHostEvents_CapturedImageEventHandler CapturedImage;
+
+        event _ISerialDeviceAxHostEvents_CanceledCaptureEventHandler CanceledCapture;
+
+        event _ISerialDeviceAxHostEvents_MarkedFingerMissingEventHandler MarkedFingerMissing;
     }
     
     /// <summary>

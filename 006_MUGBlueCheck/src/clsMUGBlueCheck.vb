@@ -12,10 +12,15 @@ Public Class clsMUGBlueCheck
         LED_RED = 1
         LED_YELLOW = 2
         LED_GREEN = 3
+        ' The names frmVelreVan uses: a hit or an error lights red, no hit green, ambiguous yellow.
+        BCLED_OFF_ON_OFF = LED_RED
+        BCLED_OFF_FLASHING_OFF = LED_GREEN
+        BCLED_OFF_SLOWFLASH_OFF = LED_YELLOW
     End Enum
     Public Enum BCImageType
         ImageType_BMP = 1
         ImageType_WSQ = 2
+        ImageType_Bitmap = ImageType_BMP
     End Enum
     Private Enum NextStateToDo
         State_NOP = 0
@@ -535,7 +540,7 @@ ERR_HANDLER:
         IO.File.Move(sFileName, sSourceImageFileName)
         'we get a temp wsq file, too, go ahead and delete that, in case of collision
         Dim sTempWsqFile = Replace(sFileName, ".bmp", ".wsq", 1, -1, CompareMethod.Text)
-        Dim sWsqFile = Replace(sSourceImageFileName, ".bmp", ".wsq", 1, -1, CompareMethod.Text)
+        Dim sWsqFile = Replace(sSourceImageFileName, ".bmp", ".WSQ", 1, -1, CompareMethod.Text)
         If IO.File.Exists(sTempWsqFile) Then
             If IO.File.Exists(sWsqFile) Then IO.File.Delete(sWsqFile)
             IO.File.Move(sTempWsqFile, sWsqFile)

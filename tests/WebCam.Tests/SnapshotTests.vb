@@ -1,0 +1,39 @@
+' Tests of NeurotecWebcamSnapshot (004) behind the licence check.
+Public Class SnapshotTests
+    <Fact> Public Sub MaxTiltKeepsItsValueOutside0To15()
+        Dim s As New NeurotecWebcamSnapshot.NeurotecWebcamSnapshot.clsNeurotecWebcamSnapshot
+        s.MaxTilt = 15 : s.MaxTilt = 16
+        Assert.Equal(15, s.MaxTilt)
+        s.MaxTilt = 0 : s.MaxTilt = -1
+        Assert.Equal(0, s.MaxTilt)
+    End Sub
+
+    <Fact> Public Sub ConfidenceKeepsItsValueOutside0To100()
+        Dim s As New NeurotecWebcamSnapshot.NeurotecWebcamSnapshot.clsNeurotecWebcamSnapshot
+        s.Confidence = 100 : s.Confidence = 101
+        Assert.Equal(100, s.Confidence)
+        s.Confidence = 0 : s.Confidence = -1
+        Assert.Equal(0, s.Confidence)
+    End Sub
+
+    <Fact> Public Sub SnapshotBeforeAnySnapshotIsOneByte()
+        Dim s As New NeurotecWebcamSnapshot.NeurotecWebcamSnapshot.clsNeurotecWebcamSnapshot
+        Assert.False(s.SnapshotReady)
+        Assert.Equal(New Byte() {0}, s.Snapshot)
+    End Sub
+End Class
+
+Public Class SnapshotExtractorTests
+    <Fact> Public Sub FaceIndexIsCheckedAgainstTheFacesFound()
+        Dim x As New NeurotecWebcamSnapshot.clsExtractor
+        Dim i, c As Integer, d As Double, t As Byte() = Nothing
+        Assert.False(x.GetFaceDetailsByIndex(-1, i, i, i, i))
+        Assert.Equal("Face Index Out-Of-Range.", x.LastError)
+        Assert.Equal(0, x.FindFacesFromImage(New Drawing.Bitmap(64, 48)))
+        Assert.False(x.GetFaceDetailsByIndex(0, i, i, i, i, c, c, c, c))
+        Assert.Equal("Face Index Out-Of-Range.", x.LastError)
+        Assert.False(x.GetFaceDetailsByIndex(0, i, i, i, i, c, c, c, c, d))
+        Assert.False(x.GetTemplateFromFaceDetailsByIndex(0, t, i))
+        Assert.Equal("No faces were found", x.LastError)
+    End Sub
+End Class
