@@ -1,5 +1,13 @@
 ' Tests of NeurotecWebcamSnapshot (004) behind the licence check.
 Public Class SnapshotTests
+    <Fact> Public Sub ComClientIsStoppedByTheLicenceCheck()
+        Dim s As Object = CreateObject("NeurotecWebcam.Snapshot")
+        s.Camera = "Integrated Webcam"
+        s.Initialize()
+        Assert.Equal("Could not obtain licenses for components: Biometrics.FaceExtraction,Devices.Cameras", s.LastError)
+        Assert.False(s.SnapshotReady)
+    End Sub
+
     <Fact> Public Sub MaxTiltKeepsItsValueOutside0To15()
         Dim s As New NeurotecWebcamSnapshot.NeurotecWebcamSnapshot.clsNeurotecWebcamSnapshot
         s.MaxTilt = 15 : s.MaxTilt = 16
