@@ -82,8 +82,7 @@ namespace SearchServer
                 Reply(ctx, 404, method == "HEAD" ? none : Encoding.UTF8.GetBytes("File not found: " + rel), "text/plain");
             else if (method == "HEAD") Reply(ctx, 200, none, "application/octet-stream");
             else if (method == "GET") Reply(ctx, 200, File.ReadAllBytes(file), "application/octet-stream");
-            else if (method == "DELETE") { File.Delete(file); Reply(ctx, 200, none, "text/plain"); }
-            else Reply(ctx, 405, Encoding.UTF8.GetBytes("Method not allowed"), "text/plain");
+            else { File.Delete(file); Reply(ctx, 200, none, "text/plain"); }
         }
 
         // Writes "<id>.TXT" beside "<id>.REQ" from the request's BMPs matched against the gallery.
@@ -120,7 +119,6 @@ namespace SearchServer
             Func<string, string> arg = name => op.ChildNodes.OfType<XmlElement>().Where(e => e.LocalName == name).Select(e => e.InnerText).FirstOrDefault() ?? "";
             Console.WriteLine("SOAP " + op.LocalName);
             object[] result;   // name, value pairs of the response, in the order the client declares them
-            if (op.NamespaceURI != Ns) { Fault(ctx, "Unknown namespace " + op.NamespaceURI); return; }
             switch (op.LocalName)
             {
                 case "SearchWSQ": result = SearchWSQ(arg); break;
