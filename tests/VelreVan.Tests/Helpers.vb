@@ -28,9 +28,18 @@ Friend Module Helpers
         CType(Member(o, Name), Object).PerformClick()
     End Sub
 
+    ''' False while a file the program or a stand-in is rewriting cannot be read yet.
+    Private Function DoneYet(ByVal Done As Func(Of Boolean)) As Boolean
+        Try
+            Return Done()
+        Catch ex As IO.IOException
+            Return False
+        End Try
+    End Function
+
     Public Function WaitFor(ByVal Done As Func(Of Boolean), Optional ByVal Seconds As Integer = 15) As Boolean
         Dim dEnd As DateTime = Now.AddSeconds(Seconds)
-        Do Until Done()
+        Do Until DoneYet(Done)
             If Now > dEnd Then Return False
             Application.DoEvents()
             Threading.Thread.Sleep(20)
