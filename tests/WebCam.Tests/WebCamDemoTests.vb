@@ -1,4 +1,6 @@
 ' Tests of WebCamDemo (007) behind the licence check.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Class EyesTrackerTests
     Private Function Tracker(ParamArray faces As Integer()()) As WebCamDemo.clsEyesTracker
         Dim t As New WebCamDemo.clsEyesTracker
