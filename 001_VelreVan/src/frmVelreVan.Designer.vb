@@ -195,6 +195,7 @@ Partial Class frmVelreVan
         Me.pbFP1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
         Me.pbFP1.TabIndex = 7
         Me.pbFP1.TabStop = False
+        Me.pbFP1.WaitOnLoad = True
         '
         'pbFP2
         '
@@ -204,6 +205,7 @@ Partial Class frmVelreVan
         Me.pbFP2.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
         Me.pbFP2.TabIndex = 8
         Me.pbFP2.TabStop = False
+        Me.pbFP2.WaitOnLoad = True
         '
         'Fps1
         '

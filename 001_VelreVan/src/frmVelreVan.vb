@@ -923,7 +923,7 @@ ErrorHandler:
 
         On Error GoTo ErrorHandler
 
-        If Not m_Path.EndsWith("\") Then m_Path = m_Path & "\"
+        If Not m_Path.EndsWith(IO.Path.DirectorySeparatorChar) Then m_Path = m_Path & IO.Path.DirectorySeparatorChar
         oCFG = New CFG.clsCFG
         oCFG.OpenCfgFile(m_Path & m_CfgLocalFile)
 

@@ -45,6 +45,13 @@ Public Class ScannerJobTests
         Assert.StartsWith("MAC", sPrefix)
         Assert.True(IO.File.Exists("FP1.BMP") And IO.File.Exists("FP2.BMP"))
         Assert.False(IO.File.Exists("RFIndex.BMP"))
+        ' A second capture loads both previews again over the first ones.
+        Array.ForEach(IO.Directory.GetFiles("queue"), AddressOf IO.File.Delete)
+        Capture("c", 30)
+        Capture("d", 40)
+        Assert.True(WaitFor(Function() QueueFiles().Length = 3))
+        Assert.Equal(New Drawing.Size(8, 8), Member(oForm, "pbFP1").Image.Size)
+        Assert.Equal(New Drawing.Size(8, 8), Member(oForm, "pbFP2").Image.Size)
         oForm.Dispose()
     End Sub
 
