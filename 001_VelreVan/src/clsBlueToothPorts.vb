@@ -102,6 +102,7 @@ GetBlueToothPortsErr:
                 Ret = Encoding.ASCII.GetString(bytBuff)
                 RemoveEndingNulls(Ret)
             End If
+            BthKey.Close()
         End If
 
         Return Ret

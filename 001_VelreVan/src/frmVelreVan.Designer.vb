@@ -221,8 +221,8 @@ Partial Class frmVelreVan
         Me.Controls.Add(Me.pbFP2)
         Me.Controls.Add(Me.pbFP1)
         Me.Controls.Add(Me.ssStatus)
-        Me.Controls.Add(Me.lblStatus)
         Me.Controls.Add(Me.btnClose)
+        Me.Controls.Add(Me.lblStatus)
         Me.Controls.Add(Me.mnuBlueCheck)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)

@@ -673,7 +673,9 @@ ErrorHandler:
 
         Exit Sub
 ErrorHandler:
-
+        m_LastError = "Error (" & Reflection.MethodBase.GetCurrentMethod().DeclaringType.Name & "." & Reflection.MethodBase.GetCurrentMethod().Name & "): " & CStr(Err.Number) & " - " & Err.Description
+        m_ScreenLog.PostMessageToForm(m_LastError, Me.lblStatus)
+        Me.TimerProcess.Enabled = True
 
     End Sub
     ''' <summary>
@@ -1149,6 +1151,7 @@ HandleError:
         Exit Function
 
 ErrorHandler:
+        If Not oFS Is Nothing Then oFS.Close()
         m_LastError = "Unable to write '" & FileName & "' ERROR: " & Err.Description
         Return RETURN_ERROR
 
@@ -1442,6 +1445,7 @@ ErrorHandler:
         Return 0
         Exit Function
 ErrorHandler:
+        If Not oFS Is Nothing Then oFS.Close()
         m_LastError = "Unable to read '" & FileName & "' ERROR: " & Err.Description
         Return RETURN_ERROR
 

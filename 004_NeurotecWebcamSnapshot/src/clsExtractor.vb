@@ -54,7 +54,7 @@ Public Class clsExtractor
 
     Public Sub New()
         m_extractor = New NLExtractor
-        m_faces = New NleFace(0) {}
+        m_faces = New NleFace() {}
         m_faceDetails = New NleDetectionDetails(0) {}
         Dim str As String = "Iod:" & m_extractor.GetParameter(NleParameterId.MinimalInterOcularDistance).ToString & ", "
         str += "roll: " & m_extractor.GetParameter(NleParameterId.MaximalRoll).ToString & ", "
@@ -112,7 +112,7 @@ Public Class clsExtractor
         End If
         Dim numFaces As Integer = 0
         ' Results from the previous image are discarded before any step that can fail.
-        m_faces = New NleFace(0) {}
+        m_faces = New NleFace() {}
         m_faceDetails = New NleDetectionDetails(0) {}
         m_errString = ""
         Try
@@ -139,11 +139,12 @@ Public Class clsExtractor
             Next f
 
         Catch ex As Exception
-            ' Only the gray image is dropped on a detection failure.
+            ' The gray image and the faces are dropped on a detection failure.
             ' GetTemplateFromFaceDetailsByIndex then reports no faces, because it checks
             ' m_grayImage first.
             m_grayImage.Dispose()
             m_grayImage = Nothing
+            m_faces = New NleFace() {}
             m_errString = "Face find error: " & ex.Message.ToString
             Return (-1)
         End Try
@@ -377,6 +378,8 @@ Public Class clsExtractor
             nlTemplate.Dispose()
         Catch ex As Exception
             m_errString = "Template extraction error: " & ex.Message.ToString
+            If nlTemplate IsNot Nothing Then nlTemplate.Dispose()
+            gImage.Dispose()
             Return (False)
         End Try
         gImage.Dispose()

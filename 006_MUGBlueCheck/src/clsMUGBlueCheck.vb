@@ -340,6 +340,10 @@ ERR_HANDLER:
         If System.IO.File.Exists(sTempFile) Then IO.File.Delete(sTempFile)
         ' The device is sent the JPEG re-encoding, whatever the source format was.
         oToSendBitmap.Save(sTempFile, System.Drawing.Imaging.ImageFormat.Jpeg)
+        oGraphics.Dispose()
+        oTargetBitmap.Dispose()
+        oThumbImage.Dispose()
+        oBmSourceImage.Dispose()
         lRet = ReadFile(sTempFile, oImageBuffer)
         If lRet <> 0 Then
             ReadAndMakeImageBufForDisplay = 1

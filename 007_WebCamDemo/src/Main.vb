@@ -66,7 +66,9 @@ Public Class Main
             Exit Function
         End If
 
+        If m_snapShot IsNot Nothing Then m_snapShot.Dispose()
         m_snapShot = frames.ToBitmap
+        frames.Dispose()
         m_newFrameReady = True
 
         Return True
@@ -148,6 +150,7 @@ Public Class Main
 
 
                             '' Move raised eyebrows faces down
+                            If pbox_Face8.Image IsNot Nothing Then pbox_Face8.Image.Dispose()
                             pbox_Face8.Image = pbox_Face7.Image
                             txt_Face8.Text = txt_Face7.Text
                             txt_Face8.BackColor = txt_Face7.BackColor
@@ -178,6 +181,7 @@ Public Class Main
 
                             '' Add a new face picture
                             UpdatePicBox(pbox_Face1, bm)
+                            bm.Dispose()
                             txt_Face1.Text = Now.ToShortTimeString()
                             ' Random.Next excludes its upper bound, so this gives 1 to 99. Values
                             ' below 75 are 74 of the 99, about 75 percent green. The mark comes
@@ -200,6 +204,7 @@ Public Class Main
                 m_eyesTracker.Clear()
             End If
 
+            If pbox_Frame.Image IsNot Nothing Then pbox_Frame.Image.Dispose()
             UpdatePicBox(pbox_Frame, m_snapShot)
             Return True
 

@@ -42,8 +42,8 @@ Public Class clsExtractor
         m_extractor = New Neurotec.Biometrics.NLExtractor()
         m_errString = ""
 
-        ' Allocate space for the 2 outputs of NLExtractor.DetectFaces()
-        ReDim m_faces(0)
+        ' The 2 outputs of NLExtractor.DetectFaces() hold no face until one is found
+        ReDim m_faces(-1)
         ReDim m_faceDetails(0)
 
         '***************************  debug  *****************************************
@@ -116,7 +116,7 @@ Public Class clsExtractor
 
         ' These are reset before detection, so a failed call never leaves the previous image's
         ' faces readable.
-        ReDim m_faces(0)
+        ReDim m_faces(-1)
         ReDim m_faceDetails(0)
 
         m_errString = ""
@@ -156,10 +156,11 @@ Public Class clsExtractor
             Next
 
         Catch ex As System.Exception
-            ' Only the gray image is released here. GetTemplateFromFaceDetailsByIndex checks it,
-            ' so it reports no faces after this failure.
+            ' The gray image and the faces are released here. GetTemplateFromFaceDetailsByIndex
+            ' checks the gray image, so it reports no faces after this failure.
             m_grayImage.Dispose()
             m_grayImage = Nothing
+            ReDim m_faces(-1)
             m_errString = "Face find error: " + ex.Message.ToString()
             retVal = -1
             GoTo RETURN_POINT
@@ -464,6 +465,8 @@ RETURN_POINT:
 
         Catch ex As System.Exception
             m_errString = "Template extraction error: " + ex.Message.ToString()
+            If extrTemplate IsNot Nothing Then extrTemplate.Dispose()
+            grayNImage.Dispose()
             GoTo RETURN_POINT
         End Try
 

@@ -23,6 +23,18 @@ Public Class ScannerJobTests
     End Sub
 
     <Fact>
+    Public Sub IniLostAfterStartIsPostedAndRetried()
+        Dim oForm = StartVelreVan(Replace(Ini, "Serial Number: BCII0042", ""), "")
+        WhenShown(Of VelreVan.frmSerialNumber)(Sub(f)
+                                                    IO.File.Delete("VelreVan.ini")
+                                                    Click(f, "btnCancel")
+                                                End Sub)
+        Assert.True(WaitFor(Function() Member(oForm, "lblStatus").Text.Contains("VelreVan.ini does not exist")))
+        Assert.True(WaitFor(Function() Member(oForm, "TimerProcess").Enabled))
+        oForm.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub SerialNumberIsAskedSavedAndWrittenIntoTheHtaFiles()
         Dim oForm = StartVelreVan(Replace(Ini, "Serial Number: BCII0042", ""))
         IO.File.WriteAllText("FPCaptureWBC.hta", "<a href=""FingerLookupWBCStart.aspx?Device=OLD"">")

@@ -8,6 +8,22 @@ Public Class SnapshotTests
         Assert.False(s.SnapshotReady)
     End Sub
 
+    <Fact> Public Sub EachFrameIsReleased()
+        Dim t = GetType(NeurotecWebcamSnapshot.NeurotecWebcamSnapshot.clsNeurotecWebcamSnapshot)
+        Dim s As New NeurotecWebcamSnapshot.NeurotecWebcamSnapshot.clsNeurotecWebcamSnapshot
+        Dim camera As New TestCamera
+        Dim timer As New Timers.Timer(300)
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static
+        t.GetField("m_cameraDevice", flags).SetValue(Nothing, camera)
+        t.GetField("m_extractor", flags).SetValue(Nothing, New NeurotecWebcamSnapshot.clsExtractor)
+        t.GetField("m_timer", flags).SetValue(Nothing, timer)
+        t.GetField("m_intialized", flags).SetValue(Nothing, True)
+        NeurotecWebcamSnapshot.NeurotecWebcamSnapshot.clsNeurotecWebcamSnapshot.TimerHandler(Nothing, Nothing)
+        s.StopCapture()
+        timer.Dispose()
+        Assert.True(TestCamera.Released(camera.Frames(0)))
+    End Sub
+
     <Fact> Public Sub MaxTiltKeepsItsValueOutside0To15()
         Dim s As New NeurotecWebcamSnapshot.NeurotecWebcamSnapshot.clsNeurotecWebcamSnapshot
         s.MaxTilt = 15 : s.MaxTilt = 16

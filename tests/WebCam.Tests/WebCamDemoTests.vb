@@ -150,3 +150,63 @@ Public Class WebCamDemoExtractorTests
         Assert.Equal("No faces were found", x.LastError)
     End Sub
 End Class
+
+''' <summary>
+''' A camera that hands out new frames and keeps them, so a test can see which were released.
+''' </summary>
+Friend Class TestCamera
+    Inherits Neurotec.Devices.NCamera
+    Public ReadOnly Frames As New List(Of Neurotec.Images.NImage)
+
+    Public Overrides ReadOnly Property DisplayName As String
+        Get
+            Return "Test Camera"
+        End Get
+    End Property
+    Public Overrides Sub StartCapturing()
+    End Sub
+    Public Overrides Sub StopCapturing()
+    End Sub
+    Public Overrides Function GetFrame() As Neurotec.Images.NImage
+        Frames.Add(Neurotec.Images.NImage.FromBitmap(New Drawing.Bitmap(64, 48)))
+        Return Frames.Last()
+    End Function
+
+    Public Shared Function Released(ByVal frame As Neurotec.Images.NImage) As Boolean
+        Try
+            frame.ToBitmap().Dispose()
+            Return False
+        Catch ex As ArgumentException
+            Return True
+        End Try
+    End Function
+End Class
+
+Public Class WebCamDemoFrameTests
+    Private Shared Function Released(ByVal image As Drawing.Image) As Boolean
+        Try
+            Return image.Width < 0
+        Catch ex As ArgumentException
+            Return True
+        End Try
+    End Function
+
+    <Fact> Public Sub EachFrameReleasesThePreviousOne()
+        Dim main As New WebCamDemo.Main
+        Dim camera As New TestCamera
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        GetType(WebCamDemo.Main).GetField("m_camera", flags).SetValue(main, camera)
+        GetType(WebCamDemo.Main).GetField("m_extr", flags).SetValue(main, New WebCamDemo.clsExtractor)
+        Dim processNextFrame = GetType(WebCamDemo.Main).GetMethod("ProcessNextFrame", flags)
+        Assert.True(processNextFrame.Invoke(main, Nothing))
+        Dim snapshot As Drawing.Image = GetType(WebCamDemo.Main).GetField("m_snapShot", flags).GetValue(main)
+        Dim frameBox As Windows.Forms.PictureBox = GetType(WebCamDemo.Main).GetProperty("pbox_Frame", flags).GetValue(main)
+        Dim thumbnail As Drawing.Image = frameBox.Image
+        Assert.True(processNextFrame.Invoke(main, Nothing))
+        Assert.True(TestCamera.Released(camera.Frames(0)))
+        Assert.True(Released(snapshot))
+        Assert.True(Released(thumbnail))
+        Assert.False(Released(frameBox.Image))
+        main.Dispose()
+    End Sub
+End Class

@@ -27,6 +27,7 @@ Public Class clsNeurotecWebcamSnapshot
     ''' and snapshot.
     ''' </summary>
     Private Shared m_timer As Timer
+    Private Shared m_frameLock As New Object
     Private Shared m_cameraDevice As NCamera
     Private Shared m_intialized As Boolean = False
     Private Shared m_extractor As clsExtractor
@@ -174,6 +175,7 @@ Public Class clsNeurotecWebcamSnapshot
         End Try
         ' The timer starts only after the camera is capturing and the extractor exists, so
         ' TimerHandler can use both.
+        If m_timer IsNot Nothing Then m_timer.Dispose()
         m_timer = New Timer(300)
         AddHandler m_timer.Elapsed, AddressOf TimerHandler
         m_timer.Enabled = True
@@ -182,7 +184,14 @@ Public Class clsNeurotecWebcamSnapshot
     Public Shared Sub TimerHandler(ByVal sender As Object, ByVal e As ElapsedEventArgs)
         'Re-entrant Code Notice
         m_timer.Enabled = False
-        ProcessFrame()
+        SyncLock m_frameLock
+            Try
+                ProcessFrame()
+            Catch ex As Exception
+                m_errString = ex.Message
+                m_errorStatus = True
+            End Try
+        End SyncLock
         m_timer.Enabled = True
     End Sub
     Private Shared Sub ProcessFrame()
@@ -203,12 +212,14 @@ Public Class clsNeurotecWebcamSnapshot
                 numFaces = m_extractor.FindFacesFromImage(snapshot)
                 ' A frame with no face is not an error, so the error state is left unchanged.
                 If numFaces = 0 Then
+                    snapshot.Dispose()
                     Return
                 End If
                 If numFaces < 0 Then
                     'Extractor found an error
                     m_errString = "Extractor Error - " & m_extractor.LastError
                     m_errorStatus = True
+                    snapshot.Dispose()
                     Return
                 End If
                 m_errString = ""
@@ -243,6 +254,7 @@ Public Class clsNeurotecWebcamSnapshot
                     End If
                 Next f
             End If
+            snapshot.Dispose()
         End If
     End Sub
     Private Shared Function GrabFrame(ByRef snapshot As System.Drawing.Image) As Boolean
@@ -259,6 +271,7 @@ Public Class clsNeurotecWebcamSnapshot
             m_errString = "Camera connection lost."
         Else
             snapshot = immage.ToBitmap()
+            immage.Dispose()
             grabFrameSuccess = True
         End If
         Return (grabFrameSuccess)
@@ -334,7 +347,7 @@ Public Class clsNeurotecWebcamSnapshot
         m_errorStatus = False
         m_snapshot = Nothing
         m_SnapshotReady = False
-        m_timer.Enabled = True
+        If m_timer IsNot Nothing Then m_timer.Enabled = True
     End Sub
     ''' <summary>
     ''' The timer keeps running. Its ticks do nothing once m_intialized is False. If StopCapturing
@@ -346,7 +359,8 @@ Public Class clsNeurotecWebcamSnapshot
             m_cameraDevice.StopCapturing()
             m_intialized = False
         Catch ex As Exception
-
+            m_errString = ex.Message
+            m_errorStatus = True
         End Try
     End Sub
 End Class
