@@ -180,17 +180,17 @@ Friend Class TestCamera
             Return True
         End Try
     End Function
-End Class
 
-Public Class WebCamDemoFrameTests
-    Private Shared Function Released(ByVal image As Drawing.Image) As Boolean
+    Public Shared Function Released(ByVal image As Drawing.Image) As Boolean
         Try
             Return image.Width < 0
         Catch ex As ArgumentException
             Return True
         End Try
     End Function
+End Class
 
+Public Class WebCamDemoFrameTests
     <Fact> Public Sub EachFrameReleasesThePreviousOne()
         Dim main As New WebCamDemo.Main
         Dim camera As New TestCamera
@@ -204,9 +204,9 @@ Public Class WebCamDemoFrameTests
         Dim thumbnail As Drawing.Image = frameBox.Image
         Assert.True(processNextFrame.Invoke(main, Nothing))
         Assert.True(TestCamera.Released(camera.Frames(0)))
-        Assert.True(Released(snapshot))
-        Assert.True(Released(thumbnail))
-        Assert.False(Released(frameBox.Image))
+        Assert.True(TestCamera.Released(snapshot))
+        Assert.True(TestCamera.Released(thumbnail))
+        Assert.False(TestCamera.Released(frameBox.Image))
         main.Dispose()
     End Sub
 End Class
