@@ -1,5 +1,5 @@
 // Stand-in for the BlueCheck scanner and its ActiveX control (SerialDeviceAxHost), which need COM
-// and the device. Compiled into the 003 interop assembly as SerialDeviceAxHost's CoClass. It is the
+// and the device. Compiled into the SERIALDEVICEACTIVEXHOSTLib interop assembly as SerialDeviceAxHost's CoClass. It is the
 // control's connection-point container, so the interop's own event provider advises its sink
 // helpers here, and it plays the scanner from a folder:
 //   $BLUECHECK_DIR/COMn/           the port "COMn"; OpenPort fails while it is missing, and a

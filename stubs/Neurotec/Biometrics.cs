@@ -1,4 +1,4 @@
-// Stand-in for the Neurotec SDK (not available here): only what 004 and 007 call.
+// Stand-in for the Neurotec SDK (not available here): only what NeurotecWebcamSnapshot and WebCamDemo call.
 // The face engine is not rebuilt: NLExtractor keeps the parameters it is given,
 // and its detection finds no face, so it never creates a template.
 using System.Collections.Generic;
@@ -7,7 +7,7 @@ using Neurotec.Images;
 
 namespace Neurotec.Biometrics
 {
-    // The ids 007 names in its own PARAM_ constants.
+    // The ids WebCamDemo names in its own PARAM_ constants.
     public enum NleParameterId : ushort
     {
         MinimalInterOcularDistance = 10101,

@@ -1,4 +1,4 @@
-// Stand-in for the Neurotec SDK (not available here): only what 004 and 007 call.
+// Stand-in for the Neurotec SDK (not available here): only what NeurotecWebcamSnapshot and WebCamDemo call.
 // The device manager lists this machine's cameras: none.
 using System.Collections.ObjectModel;
 using Neurotec.Images;

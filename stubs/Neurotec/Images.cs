@@ -1,4 +1,4 @@
-// Stand-in for the Neurotec SDK (not available here): only what 004 and 007 call.
+// Stand-in for the Neurotec SDK (not available here): only what NeurotecWebcamSnapshot and WebCamDemo call.
 // An NImage holds a System.Drawing bitmap; FromImage converts it to 8-bit grayscale.
 using System;
 using System.Drawing;

@@ -1,4 +1,4 @@
-// Stand-in for the Neurotec SDK (not available here): only what 004 and 007 call.
+// Stand-in for the Neurotec SDK (not available here): only what NeurotecWebcamSnapshot and WebCamDemo call.
 // ObtainComponents stands for the licence server, which always refuses.
 namespace Neurotec.Licensing
 {

@@ -1,4 +1,4 @@
-' Tests of NeurotecWebcamSnapshot (004) behind the licence check.
+' Tests of NeurotecWebcamSnapshot behind the licence check.
 Public Class SnapshotTests
     <Fact> Public Sub ComClientIsStoppedByTheLicenceCheck()
         Dim s As Object = CreateObject("NeurotecWebcam.Snapshot")

@@ -1,4 +1,4 @@
-' Tests of WebCamDemo (007) behind the licence check.
+' Tests of WebCamDemo behind the licence check.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Public Class EyesTrackerTests
