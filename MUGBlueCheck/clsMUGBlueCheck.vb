@@ -205,7 +205,8 @@ ERR_HANDLER:
         m_lLR = lLR
         m_lLL = lLL
         ' Index 0 is a fixed "0" and indices 1 to 10 run RT to LL. The index is also cast directly
-        ' to MUGLiveScan.Fingers at 478, so the order here must match that enum.
+        ' to MUGLiveScan.Fingers in m_oBlueCheck_CapturedImage, so the order here must match that
+        ' enum.
         ReDim m_sPrintsArray(10)
         m_sPrintsArray(0) = CStr(0)
         m_sPrintsArray(1) = CStr(m_lRT)
@@ -304,7 +305,6 @@ ERR_HANDLER:
     Private Function ReadAndMakeImageBufForDisplay(ByVal oSourceImageBuffer() As Byte, ByVal iMaxImageWidth As Integer, ByVal iMaxImageHeight As Integer, ByRef oImageBuffer() As Byte, ByRef lImageLength As Long) As Integer
         On Error GoTo ERR_HANDLER
         Dim oThumbImage As Image
-        Dim oToSendBitmap As Image
         Dim oBmSourceImage As Image
         Dim iWidthScalar As Double = 0
         Dim iHeightScalar As Double = 0
@@ -336,10 +336,9 @@ ERR_HANDLER:
         oGraphics = Graphics.FromImage(oTargetBitmap)
         oGraphics.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.HighQualityBicubic
         oGraphics.DrawImage(oThumbImage, (iMaxImageWidth - oThumbImage.Width) \ 2, (iMaxImageHeight - oThumbImage.Height) \ 2, oThumbImage.Width, oThumbImage.Height)
-        oToSendBitmap = oTargetBitmap
         If System.IO.File.Exists(sTempFile) Then IO.File.Delete(sTempFile)
         ' The device is sent the JPEG re-encoding, whatever the source format was.
-        oToSendBitmap.Save(sTempFile, System.Drawing.Imaging.ImageFormat.Jpeg)
+        oTargetBitmap.Save(sTempFile, System.Drawing.Imaging.ImageFormat.Jpeg)
         oGraphics.Dispose()
         oTargetBitmap.Dispose()
         oThumbImage.Dispose()
@@ -360,7 +359,7 @@ ERR_HANDLER:
     Public Function DisplayImage(ByVal sFileName As String, ByVal iInterval As Integer) As Integer
         On Error GoTo ERR_HANDLER
         Dim iRet As Integer = 0
-        ' The image-only area is 124x140; with text it is 124x120 (see 386).
+        ' The image-only area is 124x140; with text it is 124x120 (see DisplayImageAndText).
         iRet = ReadAndMakeImageForDisplay(sFileName, 124, 140, m_oImageBuffer, m_lImageLength)
         If iRet <> 0 Then
             DisplayImage = 1
@@ -522,8 +521,9 @@ ERR_HANDLER:
         Dim iWhichOne As MUGLiveScan.Fingers = 0
         Dim iNthToFind As Integer = 0
         For iWhichPrint As Integer = 1 To 10
-            ' Only an entry of exactly "1" counts as selected, while the total at 204 sums the raw
-            ' values, so each finger argument is expected to be 0 or 1.
+            ' Only an entry of exactly "1" counts as selected, while the total in
+            ' ConfigureToCapturePrints sums the raw values, so each finger argument is expected to
+            ' be 0 or 1.
             If m_sPrintsArray(iWhichPrint) = "1" Then
                 ' The device reports captures one at a time, so this maps the Nth capture to the
                 ' Nth selected finger, where N counts both taken and missing prints. Example: with
@@ -564,14 +564,14 @@ ERR_HANDLER:
     ''' starts from zero.
     ''' </summary>
     Private Sub IsComplete()
-        Dim l1 As Long
-        Dim l2 As Long
-        l1 = m_lNumPrintsTaken
-        l2 = m_lNumPrintsMissing
-        If l1 + l2 = m_lNumPrintsToTake Then
+        Dim lTaken As Long
+        Dim lMissing As Long
+        lTaken = m_lNumPrintsTaken
+        lMissing = m_lNumPrintsMissing
+        If lTaken + lMissing = m_lNumPrintsToTake Then
             m_lNumPrintsTaken = 0
             m_lNumPrintsMissing = 0
-            RaiseEvent PrintsComplete(l1, l2)
+            RaiseEvent PrintsComplete(lTaken, lMissing)
         End If
     End Sub
     Private Sub TimerWaitForConnect_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerWaitForConnect.Tick
