@@ -16,7 +16,6 @@ Public Class clsBlueToothPorts
     ''' </summary>
     Public Function GetBlueToothPorts(ByRef DeviceName() As String, ByRef Ports() As Integer, ByRef NumPorts As Integer) As Integer
 
-        Dim classMGR As ManagementClass
         Dim wmi As ManagementObject
         Dim port As Integer
         Dim Output As String
@@ -39,7 +38,6 @@ Public Class clsBlueToothPorts
         End If
 
         ' First we check for the Bluetooth API
-        classMGR = New ManagementClass(New ManagementPath("root\cimv2:Win32_PnPEntity"))
 
         Dim Manager As New ManagementScope("root\cimv2")
         Manager.Connect()
@@ -48,7 +46,6 @@ Public Class clsBlueToothPorts
         queryCollection = searcher.Get()
 
         For Each wmi In queryCollection
-            Output = ""
             Output = wmi("PNPDeviceID")
             If (Output.Contains("BTHENUM")) Then
                 Dim str() As String

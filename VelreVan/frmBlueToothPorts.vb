@@ -64,18 +64,18 @@ Public Class frmBlueToothPorts
 
         ' Switched off first so the search runs only once.
         Timer1.Enabled = False
-        Dim o As New clsBlueToothPorts
+        Dim oBlueToothPorts As New clsBlueToothPorts
         Dim RetCode As Integer
-        RetCode = o.GetBlueToothPorts(Devices, Ports, numdevices)
+        RetCode = oBlueToothPorts.GetBlueToothPorts(Devices, Ports, numdevices)
 
         If RetCode <> 0 Then
 
             ' With ContinueIfError set, a missing Bluetooth radio closes the dialog silently, and
             ' any other error is shown. Port and Device stay empty in both cases.
-            If m_ContinueIfError And InStr(o.LastError, "Bluetooth Radio is not supported", CompareMethod.Text) > 0 Then
+            If m_ContinueIfError And InStr(oBlueToothPorts.LastError, "Bluetooth Radio is not supported", CompareMethod.Text) > 0 Then
 
             Else
-                MsgBox(o.LastError)
+                MsgBox(oBlueToothPorts.LastError)
 
             End If
             Me.Close()
@@ -108,7 +108,7 @@ Public Class frmBlueToothPorts
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        Dim Port As String, strLen As String
+        Dim Port As String, iComPortPos As Integer
         Port = cmbDevices.Text
         If Len(Trim(Port)) <= 0 Then
             MsgBox("Please select a device")
@@ -116,9 +116,9 @@ Public Class frmBlueToothPorts
         End If
         ' For "AB - COMPORT: 5", "COMPORT: " starts at 6. The device is the first 2 characters,
         ' before the 3-character " - ", and the port starts 9 characters later, at 15.
-        strLen = InStr(Port, "COMPORT: ")
-        m_Device = Mid(Port, 1, strLen - 4)
-        Port = Mid(Port, strLen + 9)
+        iComPortPos = InStr(Port, "COMPORT: ")
+        m_Device = Mid(Port, 1, iComPortPos - 4)
+        Port = Mid(Port, iComPortPos + 9)
         m_Port = Port
         Me.Close()
     End Sub

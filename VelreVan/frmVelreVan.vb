@@ -756,11 +756,10 @@ ErrorHandler:
         End If
 
         With Me.m_MessageList
-            Dim i As Integer = 0
             Dim oMessage As clsMessage
             Dim sMessageId As String
 
-            oMessage = .GetRecByIndex(i)
+            oMessage = .GetRecByIndex(0)
             sMessageId = oMessage.MessageId
 
             Dim oFIOC As FIOC.clsFIOC = New FIOC.clsFIOC
@@ -853,11 +852,10 @@ ErrorHandler:
         Dim iHitCount As Integer
         Dim sErr As String
         With Me.m_MessageList
-            Dim i As Integer = 0
             Dim oMessage As clsMessage
             Dim sMessageId As String
 
-            oMessage = .GetRecByIndex(i)
+            oMessage = .GetRecByIndex(0)
             sMessageId = oMessage.MessageId
 
             Dim oFPS As FPS.FPS = New FPS.FPS
@@ -1482,7 +1480,6 @@ ErrorHandler:
 
         'SEND PRINTS
         For i = LBound(aDir) To UBound(aDir)
-            oFI = Nothing
             oFI = New IO.FileInfo(aDir(i))
             If oFI.Extension = ".BMP" Then
 
@@ -1525,7 +1522,6 @@ ErrorHandler:
 
         'SEND REQUEST
         For i = LBound(aDir) To UBound(aDir)
-            oFI = Nothing
             oFI = New IO.FileInfo(aDir(i))
             If oFI.Extension = ".REQ" Then
 
@@ -1610,22 +1606,21 @@ ErrorHandler:
         Dim sRequestFile As String
 
 
-        Dim aRC1() As Byte
-        Dim sRC1 As String = ""
-        Dim iRCID1 As Integer = 0
+        Dim aFinger1() As Byte
+        Dim sFinger1File As String = ""
+        Dim iFinger1Position As Integer = 0
 
-        Dim aRC2() As Byte
-        Dim sRC2 As String = ""
-        Dim iRCID2 As Integer = 0
+        Dim aFinger2() As Byte
+        Dim sFinger2File As String = ""
+        Dim iFinger2Position As Integer = 0
 
 
-        ReDim aRC1(0)
-        ReDim aRC2(0)
+        ReDim aFinger1(0)
+        ReDim aFinger2(0)
 
         i = LBound(aDir)
         bFoundRequest = False
         Do Until i > UBound(aDir) Or bFoundRequest = True
-            oFI = Nothing
             oFI = New IO.FileInfo(aDir(i))
             If oFI.Extension = ".RQW" Then
                 iRC = ReadFile(aDir(i), aFD)
@@ -1648,118 +1643,118 @@ ErrorHandler:
         sFileName = m_Path & "queue\" & sRequestFile & "." & m_oMUGLSUICommon.GetPrintFileName(MUGLiveScan.Fingers.RFIndex)
         sFileName = Replace(sFileName, ".BMP", ".WSQ", 1, , CompareMethod.Text)
         If IO.File.Exists(sFileName) Then
-            sRC1 = sFileName
-            iRCID1 = MUGLiveScan.Fingers.RFIndex
+            sFinger1File = sFileName
+            iFinger1Position = MUGLiveScan.Fingers.RFIndex
 
-            iRC = ReadFile(sRC1, aRC1)
+            iRC = ReadFile(sFinger1File, aFinger1)
             If iRC <> 0 Then Return RETURN_ERROR
 
         End If
 
-        If iRCID1 <= 0 Or iRCID2 <= 0 Then
+        If iFinger1Position <= 0 Or iFinger2Position <= 0 Then
             sFileName = m_Path & "queue\" & sRequestFile & "." & m_oMUGLSUICommon.GetPrintFileName(MUGLiveScan.Fingers.RFMiddle)
             sFileName = Replace(sFileName, ".BMP", ".WSQ", 1, , CompareMethod.Text)
             If IO.File.Exists(sFileName) Then
-                If iRCID1 <= 0 Then
-                    sRC1 = sFileName
-                    iRCID1 = MUGLiveScan.Fingers.RFMiddle
+                If iFinger1Position <= 0 Then
+                    sFinger1File = sFileName
+                    iFinger1Position = MUGLiveScan.Fingers.RFMiddle
 
-                    iRC = ReadFile(sRC1, aRC1)
+                    iRC = ReadFile(sFinger1File, aFinger1)
                     If iRC <> 0 Then Return RETURN_ERROR
 
-                ElseIf iRCID2 <= 0 Then
-                    sRC2 = sFileName
-                    iRCID2 = MUGLiveScan.Fingers.RFMiddle
+                ElseIf iFinger2Position <= 0 Then
+                    sFinger2File = sFileName
+                    iFinger2Position = MUGLiveScan.Fingers.RFMiddle
 
-                    iRC = ReadFile(sRC2, aRC2)
+                    iRC = ReadFile(sFinger2File, aFinger2)
                     If iRC <> 0 Then Return RETURN_ERROR
 
                 End If
             End If
         End If
 
-        If iRCID1 <= 0 Or iRCID2 <= 0 Then
+        If iFinger1Position <= 0 Or iFinger2Position <= 0 Then
             sFileName = m_Path & "queue\" & sRequestFile & "." & m_oMUGLSUICommon.GetPrintFileName(MUGLiveScan.Fingers.LFIndex)
             sFileName = Replace(sFileName, ".BMP", ".WSQ", 1, , CompareMethod.Text)
             If IO.File.Exists(sFileName) Then
-                If iRCID1 <= 0 Then
-                    sRC1 = sFileName
-                    iRCID1 = MUGLiveScan.Fingers.LFIndex
+                If iFinger1Position <= 0 Then
+                    sFinger1File = sFileName
+                    iFinger1Position = MUGLiveScan.Fingers.LFIndex
 
-                    iRC = ReadFile(sRC1, aRC1)
+                    iRC = ReadFile(sFinger1File, aFinger1)
                     If iRC <> 0 Then Return RETURN_ERROR
 
-                ElseIf iRCID2 <= 0 Then
-                    sRC2 = sFileName
-                    iRCID2 = MUGLiveScan.Fingers.LFIndex
+                ElseIf iFinger2Position <= 0 Then
+                    sFinger2File = sFileName
+                    iFinger2Position = MUGLiveScan.Fingers.LFIndex
 
-                    iRC = ReadFile(sRC2, aRC2)
+                    iRC = ReadFile(sFinger2File, aFinger2)
                     If iRC <> 0 Then Return RETURN_ERROR
 
                 End If
             End If
         End If
 
-        If iRCID1 <= 0 Or iRCID2 <= 0 Then
+        If iFinger1Position <= 0 Or iFinger2Position <= 0 Then
             sFileName = m_Path & "queue\" & sRequestFile & "." & m_oMUGLSUICommon.GetPrintFileName(MUGLiveScan.Fingers.LFMiddle)
             sFileName = Replace(sFileName, ".BMP", ".WSQ", 1, , CompareMethod.Text)
             If IO.File.Exists(sFileName) Then
-                If iRCID1 <= 0 Then
-                    sRC1 = sFileName
-                    iRCID1 = MUGLiveScan.Fingers.LFMiddle
+                If iFinger1Position <= 0 Then
+                    sFinger1File = sFileName
+                    iFinger1Position = MUGLiveScan.Fingers.LFMiddle
 
-                    iRC = ReadFile(sRC1, aRC1)
+                    iRC = ReadFile(sFinger1File, aFinger1)
                     If iRC <> 0 Then Return RETURN_ERROR
 
-                ElseIf iRCID2 <= 0 Then
-                    sRC2 = sFileName
-                    iRCID2 = MUGLiveScan.Fingers.LFMiddle
+                ElseIf iFinger2Position <= 0 Then
+                    sFinger2File = sFileName
+                    iFinger2Position = MUGLiveScan.Fingers.LFMiddle
 
-                    iRC = ReadFile(sRC2, aRC2)
+                    iRC = ReadFile(sFinger2File, aFinger2)
                     If iRC <> 0 Then Return RETURN_ERROR
 
                 End If
             End If
         End If
 
-        If iRCID1 <= 0 Or iRCID2 <= 0 Then
+        If iFinger1Position <= 0 Or iFinger2Position <= 0 Then
             sFileName = m_Path & "queue\" & sRequestFile & "." & m_oMUGLSUICommon.GetPrintFileName(MUGLiveScan.Fingers.RFThumb)
             sFileName = Replace(sFileName, ".BMP", ".WSQ", 1, , CompareMethod.Text)
             If IO.File.Exists(sFileName) Then
-                If iRCID1 <= 0 Then
-                    sRC1 = sFileName
-                    iRCID1 = MUGLiveScan.Fingers.RFThumb
+                If iFinger1Position <= 0 Then
+                    sFinger1File = sFileName
+                    iFinger1Position = MUGLiveScan.Fingers.RFThumb
 
-                    iRC = ReadFile(sRC1, aRC1)
+                    iRC = ReadFile(sFinger1File, aFinger1)
                     If iRC <> 0 Then Return RETURN_ERROR
 
-                ElseIf iRCID2 <= 0 Then
-                    sRC2 = sFileName
-                    iRCID2 = MUGLiveScan.Fingers.RFThumb
+                ElseIf iFinger2Position <= 0 Then
+                    sFinger2File = sFileName
+                    iFinger2Position = MUGLiveScan.Fingers.RFThumb
 
-                    iRC = ReadFile(sRC2, aRC2)
+                    iRC = ReadFile(sFinger2File, aFinger2)
                     If iRC <> 0 Then Return RETURN_ERROR
 
                 End If
             End If
         End If
 
-        If iRCID1 <= 0 Or iRCID2 <= 0 Then
+        If iFinger1Position <= 0 Or iFinger2Position <= 0 Then
             sFileName = m_Path & "queue\" & sRequestFile & "." & m_oMUGLSUICommon.GetPrintFileName(MUGLiveScan.Fingers.LFThumb)
             sFileName = Replace(sFileName, ".BMP", ".WSQ", 1, , CompareMethod.Text)
             If IO.File.Exists(sFileName) Then
-                If iRCID1 <= 0 Then
-                    sRC1 = sFileName
-                    iRCID1 = MUGLiveScan.Fingers.LFThumb
+                If iFinger1Position <= 0 Then
+                    sFinger1File = sFileName
+                    iFinger1Position = MUGLiveScan.Fingers.LFThumb
 
-                    iRC = ReadFile(sRC1, aRC1)
+                    iRC = ReadFile(sFinger1File, aFinger1)
                     If iRC <> 0 Then Return RETURN_ERROR
 
-                ElseIf iRCID2 <= 0 Then
-                    sRC2 = sFileName
-                    iRCID2 = MUGLiveScan.Fingers.LFThumb
+                ElseIf iFinger2Position <= 0 Then
+                    sFinger2File = sFileName
+                    iFinger2Position = MUGLiveScan.Fingers.LFThumb
 
-                    iRC = ReadFile(sRC2, aRC2)
+                    iRC = ReadFile(sFinger2File, aFinger2)
                     If iRC <> 0 Then Return RETURN_ERROR
 
                 End If
@@ -1768,7 +1763,7 @@ ErrorHandler:
 
         ' No usable WSQ: the marker is dropped so the request is not retried, and the call reports
         ' an error.
-        If iRCID1 <= 0 Then
+        If iFinger1Position <= 0 Then
             '0 processed
             m_LastError = "Did not find WSQ files for request '" & sRequestFile & "' in the queue directory. "
             sFileName = m_Path & "queue\" & sRequestFile & ".RQW"
@@ -1794,18 +1789,18 @@ ErrorHandler:
             Return RETURN_ERROR
         End If
 
-        Dim sID1 As String
-        Dim bExists As Boolean
+        Dim sReferenceId As String
+        Dim bSuccess As Boolean
         Dim sErr As String
         Dim oFPS As FPS.FPS = New FPS.FPS
         Dim oMessage As clsMessage
 
         oFPS.Url = m_FPSURL
-        oFPS.SearchWSQ(aRC1, iRCID1, aRC2, iRCID2, Environment.MachineName, Me.m_SerialNumber, Me.m_SubmitUserName, sID1, bExists, sErr)
+        oFPS.SearchWSQ(aFinger1, iFinger1Position, aFinger2, iFinger2Position, Environment.MachineName, Me.m_SerialNumber, Me.m_SubmitUserName, sReferenceId, bSuccess, sErr)
         Call ServerConnected()
         ' A rejected submission pauses sending for five minutes and leaves the marker, so the same
         ' request is submitted again later.
-        If bExists = False Then
+        If bSuccess = False Then
             m_LastError = "Pausing. Unable to submit WSQs for '" & sFileName & "'. " & sErr
             Me.m_Paused = True
             Me.m_PausedEnd = DateAdd(DateInterval.Minute, 5, Now)
@@ -1836,14 +1831,14 @@ ErrorHandler:
 
         'Add to the list that we're waiting on
         oMessage = New clsMessage
-        oMessage.MessageId = sID1
+        oMessage.MessageId = sReferenceId
         Call m_MessageList.AddRec(oMessage)
 
         'Delete WSQs.
         On Error Resume Next
-        IO.File.SetAttributes(sRC1, IO.FileAttributes.Normal)
+        IO.File.SetAttributes(sFinger1File, IO.FileAttributes.Normal)
         If Err.Number <> 0 Then
-            m_LastError = "Pausing. Unable to set attributes on a file '" & sRC1 & "'. " & Err.Description
+            m_LastError = "Pausing. Unable to set attributes on a file '" & sFinger1File & "'. " & Err.Description
             Me.m_Paused = True
             Me.m_PausedEnd = DateAdd(DateInterval.Minute, 5, Now)
             Return RETURN_ERROR
@@ -1851,19 +1846,19 @@ ErrorHandler:
         On Error GoTo ErrorHandler
 
         On Error Resume Next
-        IO.File.Delete(sRC1)
+        IO.File.Delete(sFinger1File)
         If Err.Number <> 0 Then
-            m_LastError = "Pausing. Unable to delete a file '" & sRC1 & "'. " & Err.Description
+            m_LastError = "Pausing. Unable to delete a file '" & sFinger1File & "'. " & Err.Description
             Me.m_Paused = True
             Me.m_PausedEnd = DateAdd(DateInterval.Minute, 5, Now)
             Return RETURN_ERROR
         End If
 
         'Delete BMPs.
-        sRC1 = Replace(sRC1, ".WSQ", ".BMP", 1, , CompareMethod.Text)
-        IO.File.SetAttributes(sRC1, IO.FileAttributes.Normal)
+        sFinger1File = Replace(sFinger1File, ".WSQ", ".BMP", 1, , CompareMethod.Text)
+        IO.File.SetAttributes(sFinger1File, IO.FileAttributes.Normal)
         If Err.Number <> 0 Then
-            m_LastError = "Pausing. Unable to set attributes on a file '" & sRC1 & "'. " & Err.Description
+            m_LastError = "Pausing. Unable to set attributes on a file '" & sFinger1File & "'. " & Err.Description
             Me.m_Paused = True
             Me.m_PausedEnd = DateAdd(DateInterval.Minute, 5, Now)
             Return RETURN_ERROR
@@ -1871,9 +1866,9 @@ ErrorHandler:
         On Error GoTo ErrorHandler
 
         On Error Resume Next
-        IO.File.Delete(sRC1)
+        IO.File.Delete(sFinger1File)
         If Err.Number <> 0 Then
-            m_LastError = "Pausing. Unable to delete a file '" & sRC1 & "'. " & Err.Description
+            m_LastError = "Pausing. Unable to delete a file '" & sFinger1File & "'. " & Err.Description
             Me.m_Paused = True
             Me.m_PausedEnd = DateAdd(DateInterval.Minute, 5, Now)
             Return RETURN_ERROR
@@ -1881,11 +1876,11 @@ ErrorHandler:
         On Error GoTo ErrorHandler
 
 
-        If iRCID2 > 0 Then
+        If iFinger2Position > 0 Then
             On Error Resume Next
-            IO.File.SetAttributes(sRC2, IO.FileAttributes.Normal)
+            IO.File.SetAttributes(sFinger2File, IO.FileAttributes.Normal)
             If Err.Number <> 0 Then
-                m_LastError = "Pausing. Unable to set attributes on a file '" & sRC2 & "'. " & Err.Description
+                m_LastError = "Pausing. Unable to set attributes on a file '" & sFinger2File & "'. " & Err.Description
                 Me.m_Paused = True
                 Me.m_PausedEnd = DateAdd(DateInterval.Minute, 5, Now)
                 Return RETURN_ERROR
@@ -1893,20 +1888,20 @@ ErrorHandler:
             On Error GoTo ErrorHandler
 
             On Error Resume Next
-            IO.File.Delete(sRC2)
+            IO.File.Delete(sFinger2File)
             If Err.Number <> 0 Then
-                m_LastError = "Pausing. Unable to delete a file '" & sRC2 & "'. " & Err.Description
+                m_LastError = "Pausing. Unable to delete a file '" & sFinger2File & "'. " & Err.Description
                 Me.m_Paused = True
                 Me.m_PausedEnd = DateAdd(DateInterval.Minute, 5, Now)
                 Return RETURN_ERROR
             End If
             On Error GoTo ErrorHandler
 
-            sRC2 = Replace(sRC2, ".WSQ", ".BMP", 1, , CompareMethod.Text)
+            sFinger2File = Replace(sFinger2File, ".WSQ", ".BMP", 1, , CompareMethod.Text)
             On Error Resume Next
-            IO.File.SetAttributes(sRC2, IO.FileAttributes.Normal)
+            IO.File.SetAttributes(sFinger2File, IO.FileAttributes.Normal)
             If Err.Number <> 0 Then
-                m_LastError = "Pausing. Unable to set attributes on a file '" & sRC2 & "'. " & Err.Description
+                m_LastError = "Pausing. Unable to set attributes on a file '" & sFinger2File & "'. " & Err.Description
                 Me.m_Paused = True
                 Me.m_PausedEnd = DateAdd(DateInterval.Minute, 5, Now)
                 Return RETURN_ERROR
@@ -1914,9 +1909,9 @@ ErrorHandler:
             On Error GoTo ErrorHandler
 
             On Error Resume Next
-            IO.File.Delete(sRC2)
+            IO.File.Delete(sFinger2File)
             If Err.Number <> 0 Then
-                m_LastError = "Pausing. Unable to delete a file '" & sRC2 & "'. " & Err.Description
+                m_LastError = "Pausing. Unable to delete a file '" & sFinger2File & "'. " & Err.Description
                 Me.m_Paused = True
                 Me.m_PausedEnd = DateAdd(DateInterval.Minute, 5, Now)
                 Return RETURN_ERROR
@@ -2160,14 +2155,14 @@ ErrorHandler:
 
         Dim oFPS As FPS.FPS = New FPS.FPS
         Dim sErr As String
-        Dim bExists As Boolean
+        Dim bSuccess As Boolean
         oFPS.Url = m_FPSURL
         Me.m_Notified = True
         ' The next time is set before the call, so a failed call also waits 15 seconds before
         ' trying again.
         Me.m_TimeToNotify = DateAdd(DateInterval.Second, 15, Now)
-        oFPS.DeviceConnected(m_SerialNumber, bExists, sErr)
-        If bExists = False Then
+        oFPS.DeviceConnected(m_SerialNumber, bSuccess, sErr)
+        If bSuccess = False Then
             m_LastError = sErr
             Return RETURN_ERROR
         End If
