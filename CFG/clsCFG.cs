@@ -46,14 +46,14 @@ namespace CFG
                     // next line.
                     LineIn = StripComment(LineIn,ref CmntOut);
                     
-                    int idp = LineIn.IndexOf(":");
+                    int iColon = LineIn.IndexOf(":");
                     // A line starting with ":" has an empty name and is skipped like a line with
                     // no colon; only the first colon splits, so "a: b:c" gives value "b:c".
-                    if(idp > 0)
+                    if(iColon > 0)
                     {
-                        Tag = LineIn.Substring(0,idp);
+                        Tag = LineIn.Substring(0,iColon);
                         Tag = Tag.Trim();
-                        Val = LineIn.Substring(idp+1);
+                        Val = LineIn.Substring(iColon+1);
                         Val = Val.Trim();
 
                         AddTagVal(Tag, Val, CmntOut);
@@ -124,7 +124,7 @@ namespace CFG
 
             for(i=0;i<m_NumTagVals;i++)
             {
-                if(m_Tags[i].ToString().ToUpper() == TAG.ToUpper())
+                if(m_Tags[i].ToString().ToUpper() == TAG)
                 {
                     return(m_Vals[i].ToString());
                 }
@@ -144,7 +144,7 @@ namespace CFG
             // a comment.
             for(i = 0;i < m_NumTagVals && !matched;++i)
             {
-                if(m_Tags[i].ToString().ToUpper() == TAG.ToUpper())
+                if(m_Tags[i].ToString().ToUpper() == TAG)
                 {
                     m_Vals[i] = Val;
                     matched = true;

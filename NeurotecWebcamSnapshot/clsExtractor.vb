@@ -72,9 +72,8 @@ Public Class clsExtractor
             m_extractor.SetParameter(NleParameterId.ConfidenceThreshold, m_confidence)
             m_extractor.SetParameter(NleParameterId.UseLiveness, True)
 
-            Dim livnessThreshold As Double = 99
-            m_extractor.SetParameter(NleParameterId.LivenessThreshold, livnessThreshold)
-            Dim MinQualityThreshold As Object = 15.0
+            Dim livenessThreshold As Double = 99
+            m_extractor.SetParameter(NleParameterId.LivenessThreshold, livenessThreshold)
 
         Catch ex As Exception
             ' A failure skips the SetParameter calls after it, which keep their earlier values.

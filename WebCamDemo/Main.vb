@@ -360,13 +360,11 @@ Public Class Main
             Dim n As Integer = deviceManager.Devices.Count
             Dim i As Integer
             Dim j As Integer
-            Dim dev As Neurotec.Devices.NDevice
 
             If n > 0 Then
 
                 'Display all devices found
                 For i = 0 To n - 1
-                    dev = deviceManager.Devices(i)
                     UpdateMsg(i.ToString & ": " & deviceManager.Devices(i).DisplayName)
                 Next
                 ' Check for the right camera selection

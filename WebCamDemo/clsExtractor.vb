@@ -59,7 +59,7 @@ Public Class clsExtractor
         ' still completes with the extractor's own defaults.
         Try
             Dim i As Integer = 20
-            m_extractor.SetParameter(Of Integer)(PARAM_FACE_IOD, CType(i, Integer))
+            m_extractor.SetParameter(Of Integer)(PARAM_FACE_IOD, i)
 
             ' The value is kept in this field so the Confidence getter returns what was last
             ' pushed to the extractor.
@@ -68,7 +68,7 @@ Public Class clsExtractor
 
             m_extractor.SetParameter(Of Boolean)(PARAM_DETECT_LIVENESS, True)
             Dim d As Double = 99
-            m_extractor.SetParameter(Of Double)(PARAM_DETECT_LIVENESS_THRESHOLD, CType(d, Double))
+            m_extractor.SetParameter(Of Double)(PARAM_DETECT_LIVENESS_THRESHOLD, d)
 
         Catch ex As System.Exception
             MsgBox(ex.ToString)

@@ -29,7 +29,7 @@ Public Class clsNeurotecWebcamSnapshot
     Private Shared m_timer As Timer
     Private Shared m_frameLock As New Object
     Private Shared m_cameraDevice As NCamera
-    Private Shared m_intialized As Boolean = False
+    Private Shared m_initialized As Boolean = False
     Private Shared m_extractor As clsExtractor
     Private Shared m_snapshot As System.Drawing.Image
     Private Shared m_SnapshotReady As Boolean = False
@@ -60,7 +60,7 @@ Public Class clsNeurotecWebcamSnapshot
     End Property
     Public ReadOnly Property Initialzed As Boolean
         Get
-            Return (m_intialized)
+            Return (m_initialized)
         End Get
     End Property
     Public Property Camera As String
@@ -119,35 +119,31 @@ Public Class clsNeurotecWebcamSnapshot
     ''' </summary>
     Public Sub New()
         m_SnapshotReady = False
-        m_intialized = False
+        m_initialized = False
         m_errorStatus = False
     End Sub
     Public Sub Initialize()
-        If m_intialized Then
+        If m_initialized Then
             Return
         End If
         Try
             ' Licenses are obtained before any camera or extraction object is created.
             If Not NLicense.ObtainComponents("/local", 5000, LicenseComponents) Then
                 m_errString = String.Format("Could not obtain licenses for components: {0}", LicenseComponents)
-                m_intialized = False
+                m_initialized = False
                 Return
             End If
         Catch ex As Exception
             m_errString = ex.Message
-            m_intialized = False
+            m_initialized = False
             m_errorStatus = True
             Return
         End Try
         Dim devicesCount As Integer
-        Dim device As NDevice
         Try
             Dim Manager As NDeviceManager = New NDeviceManager(NDeviceType.Camera, True, False)
             devicesCount = Manager.Devices.Count
             If devicesCount > 0 Then
-                For d As Integer = 0 To devicesCount - 1
-                    device = Manager.Devices(d)
-                Next d
                 ' A single camera is used whatever its name. With several cameras and no
                 ' DisplayName matching m_camera, index 0 is used.
                 Dim deviceIndex As Integer = 0
@@ -169,7 +165,7 @@ Public Class clsNeurotecWebcamSnapshot
             m_extractor = New clsExtractor
         Catch ex As Exception
             m_errString = ex.Message
-            m_intialized = False
+            m_initialized = False
             m_errorStatus = True
             Return
         End Try
@@ -179,7 +175,7 @@ Public Class clsNeurotecWebcamSnapshot
         m_timer = New Timer(300)
         AddHandler m_timer.Elapsed, AddressOf TimerHandler
         m_timer.Enabled = True
-        m_intialized = True
+        m_initialized = True
     End Sub
     Public Shared Sub TimerHandler(ByVal sender As Object, ByVal e As ElapsedEventArgs)
         'Re-entrant Code Notice
@@ -197,7 +193,7 @@ Public Class clsNeurotecWebcamSnapshot
     Private Shared Sub ProcessFrame()
         Dim snapshot As System.Drawing.Image = Nothing
         Dim grabFrameOk As Boolean
-        If m_intialized Then
+        If m_initialized Then
             grabFrameOk = GrabFrame(snapshot)
             If grabFrameOk = False Then
                 m_errorStatus = True
@@ -260,18 +256,18 @@ Public Class clsNeurotecWebcamSnapshot
     Private Shared Function GrabFrame(ByRef snapshot As System.Drawing.Image) As Boolean
         Dim grabFrameSuccess As Boolean = False
         snapshot = Nothing
-        Dim immage As NImage
+        Dim frame As NImage
         Try
-            immage = m_cameraDevice.GetFrame()
+            frame = m_cameraDevice.GetFrame()
         Catch ex As Exception
             m_errString = "Camera connection lost."
             Return (grabFrameSuccess)
         End Try
-        If immage Is Nothing Then
+        If frame Is Nothing Then
             m_errString = "Camera connection lost."
         Else
-            snapshot = immage.ToBitmap()
-            immage.Dispose()
+            snapshot = frame.ToBitmap()
+            frame.Dispose()
             grabFrameSuccess = True
         End If
         Return (grabFrameSuccess)
@@ -338,7 +334,7 @@ Public Class clsNeurotecWebcamSnapshot
 
     ''' <summary>
     ''' This clears the held snapshot so the next qualifying face is captured. It does not restart
-    ''' the camera or set m_intialized, so after StopCapture frames stay unprocessed until
+    ''' the camera or set m_initialized, so after StopCapture frames stay unprocessed until
     ''' Initialize runs again.
     ''' </summary>
     Public Sub ResetCapture()
@@ -350,14 +346,14 @@ Public Class clsNeurotecWebcamSnapshot
         If m_timer IsNot Nothing Then m_timer.Enabled = True
     End Sub
     ''' <summary>
-    ''' The timer keeps running. Its ticks do nothing once m_intialized is False. If StopCapturing
+    ''' The timer keeps running. Its ticks do nothing once m_initialized is False. If StopCapturing
     ''' throws, the flag stays True.
     ''' </summary>
     Public Sub StopCapture()
         'Halt all snapshot processing
         Try
             m_cameraDevice.StopCapturing()
-            m_intialized = False
+            m_initialized = False
         Catch ex As Exception
             m_errString = ex.Message
             m_errorStatus = True

@@ -17,7 +17,7 @@ Public Class SnapshotTests
         t.GetField("m_cameraDevice", flags).SetValue(Nothing, camera)
         t.GetField("m_extractor", flags).SetValue(Nothing, New NeurotecWebcamSnapshot.clsExtractor)
         t.GetField("m_timer", flags).SetValue(Nothing, timer)
-        t.GetField("m_intialized", flags).SetValue(Nothing, True)
+        t.GetField("m_initialized", flags).SetValue(Nothing, True)
         NeurotecWebcamSnapshot.NeurotecWebcamSnapshot.clsNeurotecWebcamSnapshot.TimerHandler(Nothing, Nothing)
         s.StopCapture()
         timer.Dispose()
