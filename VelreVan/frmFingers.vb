@@ -51,14 +51,13 @@ Public Class frmFingers
     End Sub
     Private Sub FillDisplay()
         Dim ix As Int32 = 0
-        Dim moFingers As MUGLSUICommon.clsMUGLSUICommon
         Dim iLeft As Integer
         Dim iTop As Integer
         Dim iWidth As Integer
         Dim iHeight As Integer
-        Dim strAllFingers() As String
+        Dim strFingersAllowed() As String
         Dim strPossibleFingers() As String
-        Dim strFingersAdded() As String
+        Dim strFingersSelected() As String
 
 
         iLeft = 0
@@ -66,13 +65,10 @@ Public Class frmFingers
         iWidth = 100
         iTop = 0
 
-        moFingers = New MUGLSUICommon.clsMUGLSUICommon
-
         strPossibleFingers = Split(m_FingersPossible, ",")
-        strAllFingers = Split(m_FingersAllowed, ",")
-        strFingersAdded = Split(m_FingersSelected, ",")
+        strFingersAllowed = Split(m_FingersAllowed, ",")
+        strFingersSelected = Split(m_FingersSelected, ",")
 
-        ix = 0
         For ix = LBound(strPossibleFingers) To UBound(strPossibleFingers)
             If ix >= 0 And ix <= 10 Then
                 ' Each slot's checkbox is created and added to the form only once.
@@ -92,8 +88,8 @@ Public Class frmFingers
                     .Visible = True
                     ' A finger that is selected but not allowed shows ticked and disabled, and OK
                     ' still returns it.
-                    .Enabled = IsFingerAllowed(strPossibleFingers(ix), strAllFingers)
-                    If IsFingerSelected(strPossibleFingers(ix), strFingersAdded) Then
+                    .Enabled = IsFingerAllowed(strPossibleFingers(ix), strFingersAllowed)
+                    If IsFingerSelected(strPossibleFingers(ix), strFingersSelected) Then
                         .Checked = True
                     End If
 
@@ -126,7 +122,7 @@ Public Class frmFingers
         For ix = LBound(FingersAllowed) To UBound(FingersAllowed)
             ' Names match exactly apart from case. Split keeps any spaces around commas, so the
             ' lists must not have them.
-            If Finger.ToString().ToUpper() = FingersAllowed(ix).ToString().ToUpper() Then
+            If Finger.ToUpper() = FingersAllowed(ix).ToUpper() Then
                 IsAllowed = True
                 Exit For
             End If
@@ -140,7 +136,7 @@ Public Class frmFingers
         Dim IsSelected As Boolean = False
 
         For ix = LBound(FingersSelected) To UBound(FingersSelected)
-            If Finger.ToString().ToUpper() = FingersSelected(ix).ToString().ToUpper() Then
+            If Finger.ToUpper() = FingersSelected(ix).ToUpper() Then
                 IsSelected = True
                 Exit For
             End If
@@ -166,15 +162,15 @@ Public Class frmFingers
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        Dim FingerAdded() As String
+        Dim strPossibleFingers() As String
         Dim ix As Integer
         Dim Count As Integer
         Dim bFirst As Boolean = True
         Dim strFingers As String
         Count = 0
-        FingerAdded = Split(m_FingersPossible, ",")
+        strPossibleFingers = Split(m_FingersPossible, ",")
         strFingers = ""
-        For ix = LBound(FingerAdded) To UBound(FingerAdded)
+        For ix = LBound(strPossibleFingers) To UBound(strPossibleFingers)
             If ix >= 0 And ix <= 10 Then
                 If m_CheckBox(ix).Checked = True Then
                     If bFirst Then

@@ -54,21 +54,21 @@ Public Class Main
         ' This is cleared first so a failed grab never leaves the previous frame flagged as new.
         ' m_snapShot keeps the last good bitmap.
         m_newFrameReady = False
-        Dim frames As Neurotec.Images.NImage
+        Dim frame As Neurotec.Images.NImage
         Try
-            frames = m_camera.GetFrame()
+            frame = m_camera.GetFrame()
         Catch ex As Exception
             UpdateMsg("Camera connection lost.")
             Exit Function
         End Try
-        If frames Is Nothing Then
+        If frame Is Nothing Then
             UpdateMsg("Camera connection lost.")
             Exit Function
         End If
 
         If m_snapShot IsNot Nothing Then m_snapShot.Dispose()
-        m_snapShot = frames.ToBitmap
-        frames.Dispose()
+        m_snapShot = frame.ToBitmap
+        frame.Dispose()
         m_newFrameReady = True
 
         Return True
@@ -103,14 +103,9 @@ Public Class Main
         Dim faceCount As Integer
 
         Try
-            '' To have an initial notification/image quick, get the frame in sensitive state
-            Dim imgBuffer() As Byte = Nothing
-
-            imgBuffer = m_imgBuffer
-
             '' Run the face finder, with the user configured (set via the .ini file)
             '' sensitivity....
-            m_extr.Confidence = my_configuration.m_eyeConfidence * 1.0#
+            m_extr.Confidence = my_configuration.m_eyeConfidence
 
             faceCount = m_extr.FindFacesFromImage(m_snapShot)
 
@@ -262,10 +257,9 @@ Public Class Main
 
         Dim h As Integer
         Dim w As Integer
-        Dim img2 As System.Drawing.Image = img
 
-        h = img2.Height
-        w = img2.Width
+        h = img.Height
+        w = img.Width
         ' VB "/" divides in floating point. The smaller ratio fits the whole image. For 640x480
         ' into 355x200 it is 200/480 = 0.417, giving 267x200, and small crops get enlarged.
         Dim hRatio As Double = picBox.Height / h
@@ -280,7 +274,7 @@ Public Class Main
         w = w * ratio
         h = h * ratio
 
-        picBox.Image = img2.GetThumbnailImage(w, h, Nothing, Nothing)
+        picBox.Image = img.GetThumbnailImage(w, h, Nothing, Nothing)
 
     End Sub
     '' Create a cropped face for the raised eyebrows

@@ -104,7 +104,7 @@ Public Class clsEyesTracker
         Dim foundObj As Boolean = False
         Const angleDegrees As Double = 5
         Const angleRadians As Double = angleDegrees * Math.PI / 180
-        Dim m_maxTan As Double = Math.Tan(angleRadians)
+        Dim maxTan As Double = Math.Tan(angleRadians)
         Dim comp As Integer
         Dim newDist As Integer
         Dim oldDist As Integer
@@ -114,7 +114,7 @@ Public Class clsEyesTracker
         ' dy 9 gives 0.09 and is rejected.
         tangent = Math.Abs(y1 - y2) / Math.Abs(x2 - x1)
 
-        If tangent > m_maxTan Then
+        If tangent > maxTan Then
             Exit Sub
         End If
 
