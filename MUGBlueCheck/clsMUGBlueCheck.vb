@@ -520,7 +520,7 @@ ERR_HANDLER:
         On Error GoTo ERR_HANDLER
         Dim iWhichOne As MUGLiveScan.Fingers = 0
         Dim iNthToFind As Integer = 0
-        For iWhichPrint As Integer = 1 To 10
+        For iWhichPrint As Integer = MUGLiveScan.Fingers.RFThumb To MUGLiveScan.Fingers.LFPinky
             ' Only an entry of exactly "1" counts as selected, while the total in
             ' ConfigureToCapturePrints sums the raw values, so each finger argument is expected to
             ' be 0 or 1.

@@ -55,13 +55,13 @@ namespace SERIALDEVICEACTIVEXHOSTLib
         /// then the capture number. Reordering them here changes what handlers receive without any
         /// compile error, because the first two parameters differ in type only by position.
         /// </summary>
-        public void CapturedImage(short a, string b, int c)
+        public void CapturedImage(short type, string fileName, int nCapturedNum)
         {
             if ((this.m_CapturedImageDelegate != null))
             {
                 // Any exception a handler throws travels back out through this callback into the
                 // control.
-                this.m_CapturedImageDelegate(a, b, c);
+                this.m_CapturedImageDelegate(type, fileName, nCapturedNum);
             }
         }
         
@@ -73,11 +73,11 @@ namespace SERIALDEVICEACTIVEXHOSTLib
             }
         }
         
-        public void MarkedFingerMissing(int a)
+        public void MarkedFingerMissing(int nCapturedNum)
         {
             if ((this.m_MarkedFingerMissingDelegate != null))
             {
-                this.m_MarkedFingerMissingDelegate(a);
+                this.m_MarkedFingerMissingDelegate(nCapturedNum);
             }
         }
         /// <summary>

@@ -47,7 +47,7 @@ namespace SERIALDEVICEACTIVEXHOSTLib
 			//
 			//Hook up the connection point...
 			//
-			this.m_ConnectionPoint = (IConnectionPoint)pi_connectionPoint;
+			this.m_ConnectionPoint = pi_connectionPoint;
 
 			//
 			//Init the delegate array...

@@ -41,9 +41,9 @@ Partial Class frmVelreVan
         Me.ExitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.nIcon = New System.Windows.Forms.NotifyIcon(Me.components)
         Me.tssStatusLabel = New System.Windows.Forms.ToolStripStatusLabel
-        Me.ttsBlueCheckStatus = New System.Windows.Forms.ToolStripStatusLabel
+        Me.tssBlueCheckStatus = New System.Windows.Forms.ToolStripStatusLabel
         Me.ssStatus = New System.Windows.Forms.StatusStrip
-        Me.ttsServerStatus = New System.Windows.Forms.ToolStripStatusLabel
+        Me.tssServerStatus = New System.Windows.Forms.ToolStripStatusLabel
         Me.pbFP1 = New System.Windows.Forms.PictureBox
         Me.pbFP2 = New System.Windows.Forms.PictureBox
         Me.Fps1 = New VelreVan.FPS.FPS
@@ -164,28 +164,28 @@ Partial Class frmVelreVan
         Me.tssStatusLabel.Size = New System.Drawing.Size(43, 19)
         Me.tssStatusLabel.Text = "Status"
         '
-        'ttsBlueCheckStatus
+        'tssBlueCheckStatus
         '
-        Me.ttsBlueCheckStatus.BorderSides = System.Windows.Forms.ToolStripStatusLabelBorderSides.All
-        Me.ttsBlueCheckStatus.Name = "ttsBlueCheckStatus"
-        Me.ttsBlueCheckStatus.Size = New System.Drawing.Size(183, 19)
-        Me.ttsBlueCheckStatus.Text = "Blue Check Status: Disconnected"
+        Me.tssBlueCheckStatus.BorderSides = System.Windows.Forms.ToolStripStatusLabelBorderSides.All
+        Me.tssBlueCheckStatus.Name = "tssBlueCheckStatus"
+        Me.tssBlueCheckStatus.Size = New System.Drawing.Size(183, 19)
+        Me.tssBlueCheckStatus.Text = "Blue Check Status: Disconnected"
         '
         'ssStatus
         '
-        Me.ssStatus.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tssStatusLabel, Me.ttsBlueCheckStatus, Me.ttsServerStatus})
+        Me.ssStatus.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tssStatusLabel, Me.tssBlueCheckStatus, Me.tssServerStatus})
         Me.ssStatus.Location = New System.Drawing.Point(0, 522)
         Me.ssStatus.Name = "ssStatus"
         Me.ssStatus.Size = New System.Drawing.Size(790, 24)
         Me.ssStatus.TabIndex = 6
         Me.ssStatus.Text = "BlueCheck Status:"
         '
-        'ttsServerStatus
+        'tssServerStatus
         '
-        Me.ttsServerStatus.BorderSides = System.Windows.Forms.ToolStripStatusLabelBorderSides.All
-        Me.ttsServerStatus.Name = "ttsServerStatus"
-        Me.ttsServerStatus.Size = New System.Drawing.Size(156, 19)
-        Me.ttsServerStatus.Text = "Server Status: Disconnected"
+        Me.tssServerStatus.BorderSides = System.Windows.Forms.ToolStripStatusLabelBorderSides.All
+        Me.tssServerStatus.Name = "tssServerStatus"
+        Me.tssServerStatus.Size = New System.Drawing.Size(156, 19)
+        Me.tssServerStatus.Text = "Server Status: Disconnected"
         '
         'pbFP1
         '
@@ -259,9 +259,9 @@ Partial Class frmVelreVan
     Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents nIcon As System.Windows.Forms.NotifyIcon
     Friend WithEvents tssStatusLabel As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents ttsBlueCheckStatus As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents tssBlueCheckStatus As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents ssStatus As System.Windows.Forms.StatusStrip
-    Friend WithEvents ttsServerStatus As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents tssServerStatus As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents TestModeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents pbFP1 As System.Windows.Forms.PictureBox
     Friend WithEvents pbFP2 As System.Windows.Forms.PictureBox

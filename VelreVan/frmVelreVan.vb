@@ -1363,16 +1363,16 @@ ErrorHandler:
         Me.cmsMenu.Show(System.Windows.Forms.Cursor.Position.X, System.Windows.Forms.Cursor.Position.Y - 30)
     End Sub
     Private Sub BlueToothConnected()
-        Me.ttsBlueCheckStatus.Text = "Blue Check: Connected"
+        Me.tssBlueCheckStatus.Text = "Blue Check: Connected"
     End Sub
     Private Sub BlueToothDisconnected()
-        Me.ttsBlueCheckStatus.Text = "Blue Check: Disconnected"
+        Me.tssBlueCheckStatus.Text = "Blue Check: Disconnected"
     End Sub
     Private Sub ServerConnected()
         m_ServerConnectFailureCount = 0
         LoadNormalIcon()
         ' NotifyServer compares against this exact text, so the two must stay identical.
-        Me.ttsServerStatus.Text = "Server: Connected"
+        Me.tssServerStatus.Text = "Server: Connected"
     End Sub
     Private Sub ServerDisconnected()
         ' Only the first failure in a run shows the balloon and sets a one-minute pause.
@@ -1381,7 +1381,7 @@ ErrorHandler:
             LoadWarnIcon()
             nIcon.ShowBalloonTip(3000, Me.Text, "Unable to connect to server", ToolTipIcon.Error)
             m_ServerConnectFailureCount = 1
-            Me.ttsServerStatus.Text = "Server: Disconnected"
+            Me.tssServerStatus.Text = "Server: Disconnected"
             Me.m_Paused = True
             Me.m_PausedEnd = DateAdd(DateInterval.Minute, 1, Now)
         End If
@@ -2143,7 +2143,7 @@ ErrorHandler:
         If m_NotifyServerOnConnection = False Then Return 0
         If m_FPSURL.Length <= 0 Then Return 0
         If m_SerialNumber.Length <= 0 Then Return 0
-        If Me.ttsServerStatus.Text <> "Server: Connected" Then Return 0
+        If Me.tssServerStatus.Text <> "Server: Connected" Then Return 0
         If Me.m_oMUGBlueCheck Is Nothing Then Return 0
         If Me.m_oMUGBlueCheck.IsConnected = False Then Return 0
 

@@ -94,7 +94,7 @@ Friend Module Helpers
     End Function
 
     Public Function Connected(ByVal oForm As Form) As Boolean
-        Return WaitFor(Function() Member(oForm, "ttsBlueCheckStatus").Text = "Blue Check: Connected")
+        Return WaitFor(Function() Member(oForm, "tssBlueCheckStatus").Text = "Blue Check: Connected")
     End Function
 
     ''' <summary>

@@ -124,7 +124,7 @@ Public Class ScannerJobTests
 
         IO.Directory.CreateDirectory(ScannerFile("capture", "COM2"))
         IO.Directory.Delete(ScannerFile(""), True)
-        Assert.True(WaitFor(Function() Member(oForm, "ttsBlueCheckStatus").Text = "Blue Check: Disconnected"))
+        Assert.True(WaitFor(Function() Member(oForm, "tssBlueCheckStatus").Text = "Blue Check: Disconnected"))
         WhenShown(Of VelreVan.frmPort)(Sub(f)
                                             Member(f, "txtPort").Text = "2"
                                             Click(f, "btnOK")
